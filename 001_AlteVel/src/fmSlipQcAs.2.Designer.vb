@@ -1,0 +1,53 @@
+Partial Class fmSlipQcAs
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents gbList As System.Windows.Forms.GroupBox
+    Friend WithEvents VELTAFEN21DBDataSet As AlteVel.VELTAFEN21DBDataSet
+    Friend WithEvents 월간처리완료QCBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents 월간처리완료QCTableAdapter As AlteVel.VELTAFEN21DBDataSetTableAdapters.월간처리완료QCTableAdapter
+    Friend WithEvents 미처리QCBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents 미처리QCTableAdapter As AlteVel.VELTAFEN21DBDataSetTableAdapters.미처리QCTableAdapter
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt처리비고 As System.Windows.Forms.TextBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents txt처리비용 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents txt처리업체 As System.Windows.Forms.TextBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents txt처리불량수량 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents txt처리불량유형기타 As System.Windows.Forms.TextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents cb처리불량유형 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents txt확정불량원인업체 As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents cb처리방법 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbt완료 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbt접수 As System.Windows.Forms.RadioButton
+    Friend WithEvents dt완료일시 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt접수비고 As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents txt추정불량원인업체 As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents txt현장담당자연락처 As System.Windows.Forms.TextBox
+    Friend WithEvents txt현장주소 As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents txt납품수량 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents txt접수불량수량 As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents dt납품일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents txt접수불량기타 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents cb접수불량유형 As System.Windows.Forms.ComboBox
+End Class
