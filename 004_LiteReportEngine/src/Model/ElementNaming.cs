@@ -20,7 +20,7 @@ namespace LiteReport.Engine.Model
                 EllipseElement => "Ellipse",
                 LineElement => "Line",
                 ImageElement => "Image",
-                BarcodeElement b => b.Symbology == BarcodeKind.QrCode ? "QR" : "Barcode",
+                BarcodeElement b => b.Symbology == BarcodeSymbology.Qr ? "QR" : "Barcode",
                 _ => element.Type.ToString(),
             };
         }

@@ -31,7 +31,7 @@ namespace LiteReport.Engine.Rendering
             int bodyHeight = pixelHeight;
             // With pixelHeight 100, the linear barcode body gets 72 px and the remaining 28 px are
             // left for the caption.
-            if (element.Symbology != BarcodeSymbology.QrCode && element.ShowText)
+            if (element.Symbology != BarcodeSymbology.Qr && element.ShowText)
             {
                 // 하단 캡션 공간(약 30%) 확보
                 bodyHeight = Math.Max(16, (int)(pixelHeight * 0.72));
@@ -42,7 +42,7 @@ namespace LiteReport.Engine.Rendering
                 BarcodeFormat format = ToZxingFormat(element.Symbology);
                 EncodingOptions options;
 
-                if (element.Symbology == BarcodeSymbology.QrCode)
+                if (element.Symbology == BarcodeSymbology.Qr)
                 {
                     options = new QrCodeEncodingOptions
                     {

@@ -1347,8 +1347,8 @@ namespace LiteReport.Engine.Rendering
 
             // When text is shown, the symbol gets the top 72% and the text gets the rest, with a
             // floor of 2 mm. Example: a 20 mm box gives a 14.4 mm image and 5.6 mm of text.
-            // Code128 always uses the full box for the image.
-            if (barcode.Symbology != BarcodeSymbology.Code128 && barcode.ShowText && !string.IsNullOrWhiteSpace(resolved))
+            // QR always uses the full box for the image.
+            if (barcode.Symbology != BarcodeSymbology.Qr && barcode.ShowText && !string.IsNullOrWhiteSpace(resolved))
             {
                 double imgH = barcode.Height * 0.72;
                 double textY = y + imgH;
