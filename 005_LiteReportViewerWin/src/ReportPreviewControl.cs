@@ -830,7 +830,7 @@ public sealed class ReportPreviewControl : UserControl
         return _printDocument;
     }
 
-    private float PreviewDpi => DeviceDpi <= 0 ? 96f : DeviceDpi;
+    private float PreviewDpi { get { using Graphics g = Graphics.FromHwnd(IntPtr.Zero); return g.DpiX <= 0 ? 96f : g.DpiX; } }
 
     private void ConfigurePrinterPage(PrintDocument doc)
     {
