@@ -49,7 +49,7 @@ Public Class fmPrtPreviewSlipMech
 
     Dim Qr2DBarCodeString As String
 
-    Dim PrtRdr As OleDbDataReader
+    Dim PrtRdr As SqlClient.SqlDataReader
     Dim TotalRecordCnt As Integer = 0   '전체 레코드수
     Dim CurrentPage As Integer = 0     '현재 페이지
     ''' <summary>
@@ -163,12 +163,12 @@ Public Class fmPrtPreviewSlipMech
         Return sQStr
     End Function
 
-    Private Sub LoadPrintDataReader(ByRef Rdr As OleDbDataReader, ByVal QryStr As String)
+    Private Sub LoadPrintDataReader(ByRef Rdr As SqlClient.SqlDataReader, ByVal QryStr As String)
         RunQrySelect(QryStr, Rdr)
     End Sub
 
     Private Function GetPrintDataReaderCount(ByVal SlipNo As String) As Integer
-        Dim Rdr As OleDbDataReader = Nothing
+        Dim Rdr As SqlClient.SqlDataReader = Nothing
         ' Counts SALE-SUB rows directly, without the joins used by PrintMakeQuery. MaxPage in Load
         ' is derived from this count.
         Dim QStr As String = "SELECT ISNULL(COUNT(*),0) AS 내역건수 FROM [SALE-SUB] WHERE [SALE NO] = '" + Replace(SlipNo, "'", "''") + "'"
@@ -205,7 +205,7 @@ Public Class fmPrtPreviewSlipMech
         ' When the slip has no rows, Read returns False and the column access throws. The Catch
         ' then shows the load-error box and returns an empty header.
         Dim Slip As tSlipHeader = Nothing
-        Dim Rdr As OleDbDataReader = Nothing
+        Dim Rdr As SqlClient.SqlDataReader = Nothing
         Dim QStr As String = ""
         QStr += "-- 서브가 많은 SALE-SUB 14101509 14030025 14090064 14070085 14070206    " & vbCrLf
         QStr += "SELECT                                                                  " & vbCrLf

@@ -1406,8 +1406,9 @@ Namespace Shell.Views
             End Sub
 
             Private Sub HideOsVScroll()
-                ' ShowScrollBar needs a window handle; OnHandleCreated covers the first call.
-                If IsHandleCreated Then
+                ' ShowScrollBar needs a window handle; OnHandleCreated covers the first call. Mono
+                ' has no user32 ShowScrollBar, so there the OS bar stays.
+                If IsHandleCreated AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
                     ShowScrollBar(Handle, SbVert, False)
                 End If
             End Sub

@@ -529,7 +529,7 @@ Public Class ucAttendanceStatusMonthView
                 ' 18. A 15.2 px font height gives 16 + 8 = 24.
                 Dim hdrTextH = CInt(Math.Ceiling(hf.GetHeight())) + 8
                 If hdrTextH < 18 Then hdrTextH = 18
-                For hr = 0 To hdrRows - 1
+                For hr As Integer = 0 To hdrRows - 1
                     _grid.Rows(hr).Height = hdrTextH
                     _grid.Rows(hr).TextAlign = TextAlignEnum.CenterCenter
                 Next
