@@ -7,7 +7,7 @@ INSERT INTO [dbo].[TBL_COMPANY_INFO]
     ([CMNAME], [CMNUM], [CMOWNER], [CMADDR], [CMCONDITIONS], [CMTYPE], [CMTEL], [CMFAX], [CMEMAIL], [CMBANK],
      [CMREGKEY], [CMREGSTATUS], [CMREGDATE], [SlipPaperTypeNumber])
 VALUES
-    (N'알테벨', N'000-00-00000', N'관리자', N'', N'제조', N'조명', N'', N'', N'', N'',
+    (N'우리회사', N'000-00-00000', N'관리자', N'', N'제조', N'조명', N'', N'', N'', N'',
      N'', N'', N'', 0);
 
 -- System administrator (login for both programs)

@@ -506,7 +506,7 @@ CREATE TABLE [dbo].[Supp직원] (
     [입사일]       DATE          NULL,
     [ErpEmpId]     NVARCHAR(30)  NULL,
     [사용여부]     BIT           NOT NULL CONSTRAINT [DF_Supp직원_사용여부] DEFAULT 1,
-    [연차적용제외] BIT           NULL CONSTRAINT [DF_Supp직원_연차적용제외] DEFAULT 0,
+    [연차적용제외] BIT           NOT NULL CONSTRAINT [DF_Supp직원_연차적용제외] DEFAULT 0,
     [수정일시]     DATETIME2     NULL
 );
 
@@ -629,7 +629,7 @@ CREATE TABLE [dbo].[SuppAtt신청] (
     [일수]         DECIMAL(9,3)   NULL,
     [시작일시]     DATETIME       NULL,
     [종료일시]     DATETIME       NULL,
-    [기간표기]     NVARCHAR(100)  NULL,
+    [기간표기]     NVARCHAR(200)  NULL,
     [사유]         NVARCHAR(500)  NULL,
     [제출일]       DATE           NULL,
     [조직명소냅]   NVARCHAR(100)  NULL,
@@ -669,11 +669,11 @@ CREATE TABLE [dbo].[SuppAtt신청날짜정정이력] (
     [이전시작일시] DATETIME       NULL,
     [이전종료일시] DATETIME       NULL,
     [이전일수]     DECIMAL(9,3)   NULL,
-    [이전기간표기] NVARCHAR(100)  NULL,
+    [이전기간표기] NVARCHAR(200)  NULL,
     [이후시작일시] DATETIME       NULL,
     [이후종료일시] DATETIME       NULL,
     [이후일수]     DECIMAL(9,3)   NULL,
-    [이후기간표기] NVARCHAR(100)  NULL,
+    [이후기간표기] NVARCHAR(200)  NULL,
     [이전종류코드] NVARCHAR(32)   NULL,
     [이전종류명]   NVARCHAR(50)   NULL,
     [이후종류코드] NVARCHAR(32)   NULL,

@@ -71,7 +71,6 @@ namespace C1.Win.C1FlexGrid
         public FocusRectEnum FocusRect { get; set; } = FocusRectEnum.Light;
         public HighLightEnum HighLight { get; set; } = HighLightEnum.Always;
         public KeyActionEnum KeyActionEnter { get; set; } = KeyActionEnum.MoveDown;
-        public KeyActionEnum KeyActionTab { get; set; } = KeyActionEnum.None;
         public AutoSearchEnum AutoSearch { get; set; }
         public bool ExtendLastCol { get => extendLast; set { extendLast = value; LayoutChanged(); } }
         bool extendLast;
@@ -117,12 +116,11 @@ namespace C1.Win.C1FlexGrid
             return rw.values != null && rw.values.TryGetValue(cl, out var x) ? x : null;
         }
 
-        public bool SetData(int r, int c, object value) => SetData(r, c, value, true);
-
-        public bool SetData(int r, int c, object value, bool coerce)
+        /// <summary>Stores a value; in a scrollable cell it is first converted to the column's DataType where it can be.</summary>
+        public bool SetData(int r, int c, object value)
         {
             var rw = Rows[r]; var cl = Cols[c];
-            if (coerce && r >= Rows.Fixed) value = Coerce(value, cl.DataType);
+            if (r >= Rows.Fixed) value = Coerce(value, cl.DataType);
             if (r == 0 && Rows.Fixed > 0) cl.caption = value?.ToString();
             else if (rw.data != null && cl.field != null)
             {
@@ -155,7 +153,7 @@ namespace C1.Win.C1FlexGrid
         }
 
         /// <summary>The text the cell shows: its value formatted by the cell's or the column's format.</summary>
-        public string GetDataDisplay(int r, int c)
+        internal string GetDataDisplay(int r, int c)
         {
             var v = GetData(r, c);
             if (v == null) return "";
@@ -189,13 +187,11 @@ namespace C1.Win.C1FlexGrid
             else (rw.cellStyles ?? (rw.cellStyles = new Dictionary<Column, CellStyle>()))[Cols[c]] = style;
             Invalidate();
         }
-        public CellStyle GetCellStyle(int r, int c) => Rows[r].GetCellStyle(Cols[c], false);
 
         // ---- data binding --------------------------------------------------------------------------
 
         object dataSource; IList list; PropertyDescriptorCollection props;
         internal bool IsBound => list != null;
-        public string DataMember { get; set; } = "";
 
         public object DataSource
         {
@@ -206,7 +202,7 @@ namespace C1.Win.C1FlexGrid
                 dataSource = value; list = null; props = null; rowsDirty = false;
                 if (value != null)
                 {
-                    list = ListBindingHelper.GetList(value, DataMember) as IList;
+                    list = ListBindingHelper.GetList(value) as IList;
                     props = ListBindingHelper.GetListItemProperties(list ?? value);
                     if (list is IBindingList bl) bl.ListChanged += OnListChanged;
                     BindColumns();
@@ -377,16 +373,8 @@ namespace C1.Win.C1FlexGrid
             set { EnsureLayout(); int k = scrollRows.FindIndex(i => i >= value); if (k >= 0) { scrollRow = k; UpdateScrollBars(); Invalidate(); PlaceEditor(); } }
         }
 
-        public int LeftCol
-        {
-            get { EnsureLayout(); return scrollCol < scrollCols.Count ? scrollCols[scrollCol] : Cols.Fixed; }
-            set { EnsureLayout(); int k = scrollCols.FindIndex(i => i >= value); if (k >= 0) { scrollCol = k; UpdateScrollBars(); Invalidate(); PlaceEditor(); } }
-        }
-
-        public int BottomRow { get { var v = OnScreen(true); return v.Count > 0 ? v[v.Count - 1].idx : -1; } }
-
         /// <summary>Scrolls so the cell is on screen.</summary>
-        public void ShowCell(int r, int c)
+        void ShowCell(int r, int c)
         {
             EnsureLayout();
             int k = scrollRows.IndexOf(r);
@@ -432,7 +420,7 @@ namespace C1.Win.C1FlexGrid
             return new Rectangle(vc.pos, vr.pos, vc.size, vr.size);
         }
 
-        public (int row, int col) HitTestCell(Point p)
+        (int row, int col) HitTestCell(Point p)
         {
             if (!DataArea.Contains(p)) return (-1, -1);
             int r = -1, c = -1;
@@ -448,7 +436,7 @@ namespace C1.Win.C1FlexGrid
 
         /// <summary>Equal neighbours merge: across a row whose AllowMerging is set, down a column whose
         /// AllowMerging is set (FixedOnly: fixed cells only). Ranges never cross the fixed or frozen edge.</summary>
-        public CellRange GetMergedRange(int r, int c)
+        CellRange GetMergedRange(int r, int c)
         {
             var single = new CellRange(this, r, c, r, c);
             if (merging == AllowMergingEnum.None || r < 0 || c < 0) return single;
@@ -537,7 +525,7 @@ namespace C1.Win.C1FlexGrid
             var s = Selection;
             switch (selMode)
             {
-                case SelectionModeEnum.ListBox: return Rows[r].Selected || r == row;
+                case SelectionModeEnum.ListBox: return Rows[r].selected || r == row;
                 case SelectionModeEnum.Row: return r == row;
                 case SelectionModeEnum.RowRange: return r >= s.r1 && r <= s.r2;
                 case SelectionModeEnum.Cell: return false;
@@ -574,10 +562,9 @@ namespace C1.Win.C1FlexGrid
             CellStyle custom = null;
             if (OwnerDrawCell != null)
             {
-                var e = new OwnerDrawCellEventArgs(g, r, c, rect, text);
+                var e = new OwnerDrawCellEventArgs(r, c);
                 OwnerDrawCell(this, e);
-                if (e.Handled) return;
-                custom = e.Style; text = e.Text;
+                custom = e.Style;
             }
             var st = StyleFor(r, c, custom);
             using (var b = new SolidBrush(st.BackColor)) g.FillRectangle(b, rect);
@@ -643,14 +630,6 @@ namespace C1.Win.C1FlexGrid
                 { s.c1 = Cols.Fixed; s.c2 = Cols.Count - 1; }
                 return s;
             }
-        }
-
-        public void Select(int r, int c) => Select(r, c, true);
-
-        public void Select(int r1, int c1, int r2, int c2)
-        {
-            Select(r1, c1, true);
-            rowSel = r2; colSel = c2; Invalidate();
         }
 
         void Select(int r, int c, bool show, bool force = false)
@@ -747,10 +726,10 @@ namespace C1.Win.C1FlexGrid
             var rect = CellRect(r, c);
             if (r < Rows.Fixed)
             {
+                if (AllowResizing != AllowResizingEnum.None && AllowResizing != AllowResizingEnum.Rows && Math.Abs(e.X - rect.Right) <= 3)
+                { resizeCol = c; resizeStart = e.X - ColWidth(Cols[c]); return; }
                 var m = GetMergedRange(r, c);
                 if (!m.IsSingleCell) { rect = MergedRect(m, r, c, rect); r = m.r1; c = m.c1; }
-                if (AllowResizing != AllowResizingEnum.None && AllowResizing != AllowResizingEnum.Rows && Math.Abs(e.X - rect.Right) <= 3 && Cols[c].AllowResizing)
-                { resizeCol = c; resizeStart = e.X - ColWidth(Cols[c]); return; }
                 if (c >= Cols.Fixed && r == 0 && FilterGlyph(c, rect).Contains(e.Location)) { ShowFilterMenu(c, rect); return; }
                 if (c >= Cols.Fixed && AllowSorting != AllowSortingEnum.None && Cols[c].AllowSorting) SortByHeader(c);
                 return;
@@ -758,9 +737,9 @@ namespace C1.Win.C1FlexGrid
             if (c < Cols.Fixed) c = Math.Max(col, Cols.Fixed);
             if (selMode == SelectionModeEnum.ListBox)
             {
-                if ((ModifierKeys & Keys.Control) != 0) Rows[r].Selected = !Rows[r].Selected;
-                else if ((ModifierKeys & Keys.Shift) != 0 && row >= 0) for (int i = Math.Min(row, r); i <= Math.Max(row, r); i++) Rows[i].Selected = true;
-                else foreach (Row x in Rows) x.Selected = x.Index == r;
+                if ((ModifierKeys & Keys.Control) != 0) Rows[r].selected = !Rows[r].selected;
+                else if ((ModifierKeys & Keys.Shift) != 0 && row >= 0) for (int i = Math.Min(row, r); i <= Math.Max(row, r); i++) Rows[i].selected = true;
+                else foreach (Row x in Rows) x.selected = x.Index == r;
             }
             if ((ModifierKeys & Keys.Shift) != 0 && row >= 0 && selMode != SelectionModeEnum.ListBox) { rowSel = r; colSel = c; Invalidate(); }
             else
@@ -894,6 +873,9 @@ namespace C1.Win.C1FlexGrid
                 finally { validating = false; }
                 if (!editing) return true;             // the handler ended the edit itself
                 if (v.Cancel) { activeEditor.Focus(); return false; }
+                var t = Cols[c].DataType;
+                if (t != null && t != typeof(string) && Coerce(activeEditor.Text, t) is string)
+                { activeEditor.Focus(); return false; }   // text the column type cannot hold: keep editing
                 try { SetData(r, c, activeEditor.Text); }
                 catch (Exception ex) when (ex is ArgumentException || ex is FormatException || ex is InvalidCastException || ex is System.Data.DataException)
                 { MessageBox.Show(ex.Message); activeEditor.Focus(); return false; }

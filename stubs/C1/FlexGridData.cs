@@ -55,7 +55,7 @@ namespace C1.Win.C1FlexGrid
         }
 
         /// <summary>Sorts the scrollable rows on a column; subtotal rows are removed first.</summary>
-        public void Sort(int c, bool descending)
+        void Sort(int c, bool descending)
         {
             if (!FinishEditing(false)) return;
             RemoveNodes();
@@ -242,13 +242,12 @@ namespace C1.Win.C1FlexGrid
         public void Clear() => Clear(ClearFlags.All);
         public void Clear(ClearFlags flags) => Clear(flags, 0, 0, Rows.Count - 1, Cols.Count - 1);
 
-        /// <summary>Clears the cells of a block: their values (bound data stays), their own styles and user data.</summary>
+        /// <summary>Clears the cells of a block: their values (bound data stays) and their own styles. No user data is kept, so UserData has nothing to clear.</summary>
         public void Clear(ClearFlags flags, int r1, int c1, int r2, int c2)
         {
             for (int r = Math.Max(0, Math.Min(r1, r2)); r <= Math.Min(Rows.Count - 1, Math.Max(r1, r2)); r++)
             {
                 var rw = Rows[r];
-                if ((flags & ClearFlags.UserData) != 0) rw.UserData = null;
                 for (int c = Math.Max(0, Math.Min(c1, c2)); c <= Math.Min(Cols.Count - 1, Math.Max(c1, c2)); c++)
                 {
                     var cl = Cols[c];

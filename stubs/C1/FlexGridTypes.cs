@@ -36,7 +36,6 @@ namespace C1.Win.C1FlexGrid
     public enum AutoSearchEnum { None, FromTop, FromCursor }
     public enum ShowButtonsEnum { WithFocus, Always, WhenEditing, Never }
     public enum BorderStyleEnum { None, Flat, Double, Raised, Inset, Groove, Fillet, Dotted }
-    public enum BorderDirEnum { Both, Horizontal, Vertical }
     public enum VisualStyle { Custom, System, Office2007Blue, Office2007Silver, Office2007Black, Office2010Blue, Office2010Silver, Office2010Black }
     [Flags] public enum FileFlags { None = 0, IncludeFixedCells = 1, VisibleOnly = 2, AsDisplayed = 4, SaveMergedRanges = 8, OpenXml = 16, NoFreezing = 32 }
 
@@ -45,6 +44,7 @@ namespace C1.Win.C1FlexGrid
         public RowColEventArgs(int row, int col) { Row = row; Col = col; }
         public int Row { get; }
         public int Col { get; }
+        /// <summary>Set by a StartEdit or ValidateEdit handler to refuse the edit.</summary>
         public bool Cancel { get; set; }
     }
 
@@ -65,7 +65,6 @@ namespace C1.Win.C1FlexGrid
         public RangeEventArgs(CellRange oldRange, CellRange newRange) { OldRange = oldRange; NewRange = newRange; }
         public CellRange OldRange { get; }
         public CellRange NewRange { get; }
-        public bool Cancel { get; set; }
     }
 
     public class SortColEventArgs : EventArgs
@@ -73,22 +72,15 @@ namespace C1.Win.C1FlexGrid
         public SortColEventArgs(int col, bool descending) { Col = col; Order = descending ? SortOrder.Descending : SortOrder.Ascending; }
         public int Col { get; }
         public SortOrder Order { get; }
-        public bool Cancel { get; set; }
-        public bool Handled { get; set; }
     }
 
-    /// <summary>Raised before a cell is painted; a handler may replace <see cref="Style"/> or the text.</summary>
+    /// <summary>Raised before a cell is painted; a handler may give it another <see cref="Style"/>.</summary>
     public class OwnerDrawCellEventArgs : EventArgs
     {
-        internal OwnerDrawCellEventArgs(Graphics g, int row, int col, Rectangle bounds, string text)
-        { Graphics = g; Row = row; Col = col; Bounds = bounds; Text = text; }
-        public Graphics Graphics { get; }
+        internal OwnerDrawCellEventArgs(int row, int col) { Row = row; Col = col; }
         public int Row { get; }
         public int Col { get; }
-        public Rectangle Bounds { get; }
         public CellStyle Style { get; set; }
-        public string Text { get; set; }
-        public bool Handled { get; set; }
     }
 
     public delegate void RowColEventHandler(object sender, RowColEventArgs e);
@@ -107,14 +99,13 @@ namespace C1.Win.C1FlexGrid
         public BorderStyleEnum Style { get => style ?? BorderStyleEnum.Flat; set { style = value; owner.Changed(); } }
         public int Width { get => width ?? 1; set { width = value; owner.Changed(); } }
         public Color Color { get => color ?? Color.Silver; set { color = value; owner.Changed(); } }
-        public BorderDirEnum Direction { get; set; }
     }
 
     /// <summary>A named set of cell attributes. Unset attributes fall back to the next style in the cell's chain.</summary>
     public class CellStyle
     {
         internal Color? back, fore; internal Font font; internal TextAlignEnum? align; internal string format;
-        internal bool? wordWrap; internal Type dataType; internal C1FlexGrid grid;
+        internal bool? wordWrap; internal C1FlexGrid grid;
         internal CellStyle(string name, C1FlexGrid grid) { Name = name; this.grid = grid; Border = new CellBorder(this); }
         public string Name { get; }
         public Color BackColor { get => back ?? Color.Empty; set { back = value; Changed(); } }
@@ -123,16 +114,15 @@ namespace C1.Win.C1FlexGrid
         public TextAlignEnum TextAlign { get => align ?? TextAlignEnum.GeneralCenter; set { align = value; Changed(); } }
         public string Format { get => format; set { format = value; Changed(); } }
         public bool WordWrap { get => wordWrap ?? false; set { wordWrap = value; Changed(); } }
-        public Type DataType { get => dataType; set { dataType = value; Changed(); } }
         public CellBorder Border { get; }
         internal void Changed() { grid?.Invalidate(); }
 
         /// <summary>Copies the attributes set in <paramref name="s"/> over this style.</summary>
-        public void MergeWith(CellStyle s)
+        internal void MergeWith(CellStyle s)
         {
             if (s == null) return;
             back = s.back ?? back; fore = s.fore ?? fore; font = s.font ?? font; align = s.align ?? align;
-            format = s.format ?? format; wordWrap = s.wordWrap ?? wordWrap; dataType = s.dataType ?? dataType;
+            format = s.format ?? format; wordWrap = s.wordWrap ?? wordWrap;
             Border.style = s.Border.style ?? Border.style; Border.width = s.Border.width ?? Border.width;
             Border.color = s.Border.color ?? Border.color;
             Changed();
@@ -146,7 +136,7 @@ namespace C1.Win.C1FlexGrid
         }
     }
 
-    public class CellStyleCollection : IEnumerable
+    public class CellStyleCollection
     {
         readonly Dictionary<string, CellStyle> map = new Dictionary<string, CellStyle>(StringComparer.OrdinalIgnoreCase);
         readonly C1FlexGrid grid;
@@ -171,16 +161,11 @@ namespace C1.Win.C1FlexGrid
         internal CellStyle Subtotal0 { get; }
         /// <summary>The style of that name, or Nothing when there is none.</summary>
         public CellStyle this[string name] => name != null && map.TryGetValue(name, out var s) ? s : null;
-        public int Count => map.Count;
         public CellStyle Add(string name)
         {
             if (map.TryGetValue(name, out var s)) return s;
             s = new CellStyle(name, grid); map[name] = s; return s;
         }
-        public CellStyle Add(string name, CellStyle basedOn) { var s = Add(name); s.MergeWith(basedOn); return s; }
-        public bool Contains(string name) => map.ContainsKey(name);
-        public void Remove(string name) => map.Remove(name);
-        public IEnumerator GetEnumerator() => map.Values.GetEnumerator();
     }
 
     /// <summary>A block of cells (r1,c1)-(r2,c2) of one grid.</summary>
@@ -190,17 +175,12 @@ namespace C1.Win.C1FlexGrid
         public int r1, c1, r2, c2;
         internal CellRange(C1FlexGrid g, int r1, int c1, int r2, int c2) { grid = g; this.r1 = r1; this.c1 = c1; this.r2 = r2; this.c2 = c2; }
         public int TopRow => Math.Min(r1, r2);
-        public int BottomRow => Math.Max(r1, r2);
-        public int LeftCol => Math.Min(c1, c2);
-        public int RightCol => Math.Max(c1, c2);
+        internal int BottomRow => Math.Max(r1, r2);
+        internal int LeftCol => Math.Min(c1, c2);
+        internal int RightCol => Math.Max(c1, c2);
         public bool IsValid => grid != null && r1 >= 0 && c1 >= 0 && r2 >= 0 && c2 >= 0 && BottomRow < grid.Rows.Count && RightCol < grid.Cols.Count;
-        public bool IsSingleCell => r1 == r2 && c1 == c2;
-        public bool Contains(int row, int col) => row >= TopRow && row <= BottomRow && col >= LeftCol && col <= RightCol;
-        public object Data
-        {
-            get => IsValid ? grid[TopRow, LeftCol] : null;
-            set { for (int r = TopRow; r <= BottomRow; r++) for (int c = LeftCol; c <= RightCol; c++) grid[r, c] = value; }
-        }
+        internal bool IsSingleCell => r1 == r2 && c1 == c2;
+        internal bool Contains(int row, int col) => row >= TopRow && row <= BottomRow && col >= LeftCol && col <= RightCol;
         /// <summary>The style of the top-left cell (Nothing when it has none of its own).</summary>
         public CellStyle Style
         {
@@ -217,7 +197,6 @@ namespace C1.Win.C1FlexGrid
                 return s;
             }
         }
-        public void Clear(ClearFlags flags) => grid.Clear(flags, TopRow, LeftCol, BottomRow, RightCol);
     }
 
     /// <summary>What rows and columns share: visibility, editing, merging, style and alignment.</summary>
@@ -230,11 +209,9 @@ namespace C1.Win.C1FlexGrid
         public bool IsVisible => Visible && !(this is Row r && r.filteredOut);
         public bool AllowEditing { get; set; } = true;
         public bool AllowMerging { get; set; }
-        public object UserData { get; set; }
         public CellStyle Style { get => style; set { style = value; grid?.Invalidate(); } }
         public CellStyle StyleNew { get { if (style == null || style.Name != "") { var n = new CellStyle("", grid); n.MergeWith(style); style = n; } return style; } }
         public TextAlignEnum TextAlign { get => style?.align ?? TextAlignEnum.GeneralCenter; set => StyleNew.TextAlign = value; }
-        public bool IsFixed => this is Row ? Index < grid.Rows.Fixed : Index < grid.Cols.Fixed;
     }
 
     public class Column : RowCol
@@ -245,18 +222,15 @@ namespace C1.Win.C1FlexGrid
         public string Name { get; set; }
         public string Caption { get => caption ?? ""; set { caption = value; grid?.Invalidate(); } }
         public int Width { get => width; set { width = value; grid?.LayoutChanged(); } }
-        public int WidthDisplay { get => grid.ColWidth(this); set => Width = value; }
         public string Format { get; set; }
         public string ComboList { get; set; }
         public Type DataType { get => dataType; set { dataType = value; grid?.Invalidate(); } }
         public TextAlignEnum TextAlignFixed { get => alignFixed ?? TextAlignEnum.CenterCenter; set { alignFixed = value; grid?.Invalidate(); } }
         public ImageAlignEnum ImageAlign { get; set; }
         public bool AllowSorting { get; set; } = true;
-        public bool AllowResizing { get; set; } = true;
-        public bool AllowDragging { get; set; } = true;
         public AllowFiltering AllowFiltering { get; set; }
         public ColumnFilter Filter => filter;
-        public bool Selected => grid.Selection.LeftCol <= Index && Index <= grid.Selection.RightCol;
+        /// <summary>The value of this column in a row.</summary>
         public object this[int row] { get => grid[row, Index]; set => grid[row, Index] = value; }
         public void Move(int index) => grid.Cols.Move(Index, index);
         public override string ToString() => Name;
@@ -279,12 +253,8 @@ namespace C1.Win.C1FlexGrid
         int height = -1;
         internal Row(C1FlexGrid g) { grid = g; }
         public int Height { get => height; set { height = value; grid?.LayoutChanged(); } }
-        public int HeightDisplay { get => grid.RowHeight(this); set => Height = value; }
         public bool IsNode { get; internal set; }
-        public bool Selected { get; set; }
-        public object DataSource => data;
-        public object this[int col] { get => grid[Index, col]; set => grid[Index, col] = value; }
-        public object this[string col] { get => grid[Index, col]; set => grid[Index, col] = value; }
+        internal bool selected;
 
         internal CellStyle GetCellStyle(Column c, bool create)
         {
@@ -318,9 +288,7 @@ namespace C1.Win.C1FlexGrid
         public int Frozen { get => frozen; set { frozen = Math.Max(0, value); grid.LayoutChanged(); } }
         public int DefaultSize { get; set; } = -1;
         public int MinSize { get; set; }
-        public int MaxSize { get; set; }
-        public T Add() => Insert(list.Count);
-        public T Insert(int index) { var x = Create(); list.Insert(index, x); Renumber(); return x; }
+        public T Add() { var x = Create(); list.Add(x); Renumber(); return x; }
         public void Remove(int index) { list.RemoveAt(index); Renumber(); }
         public void Remove(T item) { list.Remove(item); Renumber(); }
         public void RemoveRange(int index, int count) { list.RemoveRange(index, Math.Min(count, list.Count - index)); Renumber(); }
@@ -348,7 +316,6 @@ namespace C1.Win.C1FlexGrid
                 base.Fixed = value;
             }
         }
-        public int DefaultHeight => grid.RowHeight(null);
     }
 
     public class ColumnCollection : RowColCollection<Column>
@@ -358,7 +325,7 @@ namespace C1.Win.C1FlexGrid
         public Column this[int index] => list[index];
         /// <summary>The column of that name, or Nothing.</summary>
         public Column this[string name] => IndexOf(name) is int i && i >= 0 ? list[i] : null;
-        public int IndexOf(string name)
+        internal int IndexOf(string name)
         {
             for (int i = 0; i < list.Count; i++) if (string.Equals(list[i].Name, name, StringComparison.OrdinalIgnoreCase)) return i;
             return -1;

@@ -230,7 +230,7 @@ public sealed class Ctx
 {
     public Dictionary<string, Var> Vars = new(StringComparer.OrdinalIgnoreCase);
     public Dictionary<string, (TableDef Def, string SqlName)> Pseudo = new(StringComparer.OrdinalIgnoreCase);
-    public long RowCount; public int LastError, TryDepth; public bool NoCount; public IResultSink Sink; public string Text; public SqlError Caught;
+    public long RowCount; public object ScopeIdentity; public int LastError, TryDepth; public bool NoCount; public IResultSink Sink; public string Text; public SqlError Caught;
 }
 sealed class BreakSignal : Exception { }
 sealed class ContinueSignal : Exception { }
@@ -243,12 +243,11 @@ public sealed class Session : IDisposable
     public object LastIdentity; public int FetchStatus = -1, TranCount; public bool Startup;
     readonly Dictionary<string, Cursor> cursors = new(StringComparer.OrdinalIgnoreCase);
     long txSeq; int tempSeq;
-    static readonly TSql160Parser Parser = new(true);
 
     public Session(Engine e, SqliteConnection c, int id) { E = e; C = c; Id = id; }
     public void Dispose() => Close();
     public void Close() { try { if (TranCount > 0) Catalog.Exec(C, "ROLLBACK"); } catch { } C.Dispose(); }
-    public void Reset() { if (TranCount > 0) Rollback(); cursors.Clear(); LastIdentity = null; }
+    public void Reset(bool endTran) { if (endTran && TranCount > 0) Rollback(); cursors.Clear(); LastIdentity = null; }
 
     byte[] Desc() => BitConverter.GetBytes(((long)Id << 32) | txSeq);
     public byte[] Begin() { if (TranCount++ == 0) { txSeq++; Catalog.Exec(C, "BEGIN IMMEDIATE"); } return Desc(); }
@@ -270,7 +269,7 @@ public sealed class Session : IDisposable
 
     public void ExecuteBatch(string sql, Dictionary<string, (SqlType, object)> prm, IResultSink sink)
     {
-        var script = Parser.Parse(new StringReader(sql), out var errs) as TSqlScript;
+        var script = new TSql160Parser(true).Parse(new StringReader(sql), out var errs) as TSqlScript;
         if (errs.Count > 0)
         {
             var pe = errs[0]; var m = Regex.Match(pe.Message, @"near (.*)\.$");
@@ -525,7 +524,7 @@ public sealed class Session : IDisposable
                 sql = $"INSERT INTO {Q(td.Name)} ({colList}) VALUES " + string.Join(", ", vs.RowValues.Select(rv =>
                 {
                     if (rv.ColumnValues.Count != cols.Count) throw new SqlError(rv.ColumnValues.Count > cols.Count ? 110 : 109, $"There are {(rv.ColumnValues.Count > cols.Count ? "fewer" : "more")} columns in the INSERT statement than values specified in the VALUES clause. The number of values in the VALUES clause must match the number of columns specified in the INSERT statement.", 15, true);
-                    return "(" + string.Join(", ", rv.ColumnValues.Select((v, i) => v is DefaultLiteral ? Def(cols[i]) : Cv(tr.E(v, empty).Sql, tr.E(v, empty).T, cols[i].Type)).Concat(defs.Select(Def))) + ")";
+                    return "(" + string.Join(", ", rv.ColumnValues.Select((v, i) => { if (v is DefaultLiteral) return Def(cols[i]); var (vs, vt) = tr.E(v, empty); return Cv(vs, vt, cols[i].Type); }).Concat(defs.Select(Def))) + ")";
                 }));
                 break;
             case SelectInsertSource ss:
@@ -540,7 +539,7 @@ public sealed class Session : IDisposable
         var trig = td.Triggers.Where(t => t.Insert).ToList();
         long before = trig.Count > 0 ? (long)(Scalar($"SELECT ifnull(max(rowid),0) FROM {Q(td.Name)}") ?? 0L) : 0;
         int n = NonQuery(sql, tr);
-        if (td.HasIdentity && n > 0) LastIdentity = Scalar("SELECT last_insert_rowid()");
+        if (td.HasIdentity && n > 0) x.ScopeIdentity = LastIdentity = Scalar("SELECT last_insert_rowid()");
         Done(x, 0xC3, n);
         if (trig.Count > 0 && n > 0) Fire(td, trig, x, null, $"SELECT * FROM {Q(td.Name)} WHERE rowid > {before}");
     }
@@ -555,13 +554,13 @@ public sealed class Session : IDisposable
         {
             if (sc is not AssignmentSetClause a || a.Column == null) throw new SqlError(102, "Unsupported SET clause.", 15);
             var col = td.Col(a.Column.MultiPartIdentifier.Identifiers[^1].Value) ?? throw new SqlError(207, $"Invalid column name '{a.Column.MultiPartIdentifier.Identifiers[^1].Value}'.", 16, true);
-            var (v, t) = tr.E(a.NewValue, s);
+            var (v, t) = tr.E(a.NewValue is DefaultLiteral && col.Default != null ? col.Default : a.NewValue, s);
             if (a.AssignmentKind != AssignmentKind.Equals)
             {
                 var op = a.AssignmentKind switch { AssignmentKind.AddEquals => "+", AssignmentKind.SubtractEquals => "-", AssignmentKind.MultiplyEquals => "*", _ => "/" };
                 v = op == "+" && col.Type.IsString ? $"({Q(col.Name)} || {v})" : $"({Q(col.Name)} {op} {v})"; t = col.Type;
             }
-            return $"{Q(col.Name)} = {(a.NewValue is DefaultLiteral ? "NULL" : Cv(v, t, col.Type))}";
+            return $"{Q(col.Name)} = {Cv(v, t, col.Type)}";
         }).ToList();
         var where = spec.WhereClause?.SearchCondition != null ? " WHERE " + tr.B(spec.WhereClause.SearchCondition, s) : "";
         if (spec.TopRowFilter != null)

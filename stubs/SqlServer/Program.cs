@@ -33,11 +33,21 @@ public static class Program
         listener.Start();
         Console.WriteLine($"ready 127.0.0.1,{port}");
         Console.Out.Flush();
+        // Under `dotnet run` we are its child: stop when it is stopped (killing it does not pass the signal on).
+        int parent = ParentPid();
+        if (File.Exists($"/proc/{parent}/comm") && File.ReadAllText($"/proc/{parent}/comm").Trim() == "dotnet")
+            new Thread(() => { while (true) { Thread.Sleep(1000); if (ParentPid() != parent) Environment.Exit(0); } }) { IsBackground = true }.Start();
         while (true)
         {
             var client = listener.AcceptTcpClient();
             client.NoDelay = true;
             new Thread(new Tds(client, cert, engine).Run) { IsBackground = true }.Start();
         }
+    }
+
+    static int ParentPid()
+    {
+        try { var s = File.ReadAllText("/proc/self/stat"); return int.Parse(s[(s.LastIndexOf(')') + 2)..].Split(' ')[1]); }
+        catch (IOException) { return -1; }
     }
 }

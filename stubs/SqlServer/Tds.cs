@@ -84,7 +84,7 @@ public sealed class Tds : IResultSink
             while (true)
             {
                 var (type, status, data) = ReadMessage();
-                if ((status & 0x08) != 0 || (status & 0x10) != 0) session.Reset();
+                if ((status & 0x18) != 0) session.Reset((status & 0x08) != 0);
                 try
                 {
                     switch (type)

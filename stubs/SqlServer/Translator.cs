@@ -64,10 +64,10 @@ public sealed class Translator
                 }
             case BinaryExpression be: return Binary(be, s);
             case ScalarSubquery sq: { var (sql, cols) = Query(sq.QueryExpression, s); return ("(" + sql + ")", cols[0].Type); }
-            case CastCall c: return Cast(E(c.Parameter, s), SqlType.From(c.DataType), 0, null);
-            case ConvertCall c: return Cast(E(c.Parameter, s), SqlType.From(c.DataType), 0, c.Style == null ? null : E(c.Style, s).Sql);
-            case TryCastCall c: return Cast(E(c.Parameter, s), SqlType.From(c.DataType), 2, null);
-            case TryConvertCall c: return Cast(E(c.Parameter, s), SqlType.From(c.DataType), 2, c.Style == null ? null : E(c.Style, s).Sql);
+            case CastCall c: return Cast(E(c.Parameter, s), CastType(c.DataType), 0, null);
+            case ConvertCall c: return Cast(E(c.Parameter, s), CastType(c.DataType), 0, c.Style == null ? null : E(c.Style, s).Sql);
+            case TryCastCall c: return Cast(E(c.Parameter, s), CastType(c.DataType), 2, null);
+            case TryConvertCall c: return Cast(E(c.Parameter, s), CastType(c.DataType), 2, c.Style == null ? null : E(c.Style, s).Sql);
             case CoalesceExpression ce:
                 {
                     var items = ce.Expressions.Select(x => E(x, s)).ToList(); var t = items.Select(x => x.T).Aggregate(SqlType.Higher);
@@ -103,6 +103,14 @@ public sealed class Translator
             case FunctionCall fc: return Func(fc, s);
             default: throw Err(102, $"Incorrect syntax near '{e.GetType().Name}' (not supported by the stand-in).");
         }
+    }
+
+    // CAST/CONVERT to a string type without a length means length 30.
+    static SqlType CastType(DataTypeReference d)
+    {
+        var t = SqlType.From(d);
+        if (t.IsString && d is SqlDataTypeReference { Parameters.Count: 0 }) t = new SqlType(t.Kind, 30);
+        return t;
     }
 
     (string Sql, SqlType T) Str((string Sql, SqlType T) a) => a.T.IsString ? a : (Conform(a.Sql, a.T, SqlType.NVarMax), new SqlType(TK.NVarChar, 30));
@@ -257,7 +265,7 @@ public sealed class Translator
             case "FLOOR": case "CEILING": { var a = A(0); return ($"t{name.ToLowerInvariant()}({a.Sql})", a.T.IsInteger ? a.T : a.T.Kind == TK.Decimal ? new SqlType(TK.Decimal, -1, a.T.Precision, 0) : a.T); }
             case "POWER": { var a = A(0); return ($"tpower({a.Sql},{A(1).Sql})", a.T); }
             case "SIGN": { var a = A(0); return ($"(CASE WHEN {a.Sql} > 0 THEN 1 WHEN {a.Sql} < 0 THEN -1 WHEN {a.Sql} = 0 THEN 0 END)", a.T); }
-            case "SCOPE_IDENTITY": return (Param(S.LastIdentity), new SqlType(TK.Decimal, -1, 38, 0));
+            case "SCOPE_IDENTITY": return (Param(X.ScopeIdentity), new SqlType(TK.Decimal, -1, 38, 0));
             case "NEWID": return ("tnewid()", new SqlType(TK.NVarChar, 36));
             case "ISNUMERIC": return ($"tisnumeric({A(0).Sql})", SqlType.Int);
             case "DB_NAME": return (Lit("VELTAFEN21DB"), new SqlType(TK.NVarChar, 128));
@@ -280,6 +288,13 @@ public sealed class Translator
         if (ls && rs) return $"{l.Sql} {op} ({r.Sql}) COLLATE TSQL";
         if (l.T.IsString && r.T.IsNumeric) return $"{Conform(l.Sql, l.T, r.T.IsInteger ? SqlType.Float : r.T)} {op} {r.Sql}";
         if (r.T.IsString && l.T.IsNumeric) return $"{l.Sql} {op} {Conform(r.Sql, r.T, l.T.IsInteger ? SqlType.Float : l.T)}";
+        // exact numerics are held as REAL: compare them rounded to their scale, as T-SQL's exact values would compare
+        int Sc(SqlType t) => t.Kind == TK.Decimal ? t.Scale : t.Kind is TK.Money or TK.SmallMoney ? 4 : 0;
+        if (l.T.IsNumeric && r.T.IsNumeric && (Sc(l.T) > 0 || Sc(r.T) > 0) && l.T.Kind is not (TK.Float or TK.Real) && r.T.Kind is not (TK.Float or TK.Real))
+        {
+            int sc = Math.Max(Sc(l.T), Sc(r.T));
+            return $"round({l.Sql},{sc}) {op} round({r.Sql},{sc})";
+        }
         return $"{l.Sql} {op} {r.Sql}";
     }
 

@@ -163,7 +163,7 @@ public static class Conv
             string s = v switch
             {
                 string x => x,
-                long l => from.Kind == TK.Bit ? l.ToString(Inv) : l.ToString(Inv),
+                long l => l.ToString(Inv),
                 double d => Num(d, from),
                 byte[] b => Encoding.Unicode.GetString(b),
                 _ => System.Convert.ToString(v, Inv)
@@ -243,7 +243,7 @@ public static class Conv
                 return System.DateTime.ParseExact((string)Convert(v, SqlType.NVarMax, SqlType.DateTime2, false), DtFmt, Inv);
             case TK.Time: return TimeSpan.ParseExact((string)Convert(v, SqlType.NVarMax, new SqlType(TK.Time), false), TFmt, Inv);
             case TK.Binary: return v is byte[] b ? b : Encoding.Unicode.GetBytes(v.ToString());
-            default: return (string)Convert(v, t.Kind == TK.Unknown ? SqlType.Unknown : SqlType.Unknown, SqlType.NVarMax, false);
+            default: return (string)Convert(v, SqlType.Unknown, SqlType.NVarMax, false);
         }
     }
 }

@@ -495,14 +495,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 품목코드Row
-            Get
-                Return CType(Me.Rows(index),품목코드Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("품목코드", GetType(String), Nothing, Global.System.Data.MappingType.Element))
             MyBase.Columns.Add(New Global.System.Data.DataColumn("품명", GetType(String), Nothing, Global.System.Data.MappingType.Element))
@@ -575,14 +567,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 월간처리완료QCRow
-            Get
-                Return CType(Me.Rows(index),월간처리완료QCRow)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -673,14 +657,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 미처리QCRow
-            Get
-                Return CType(Me.Rows(index),미처리QCRow)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("AS접수전표번호", GetType(String), Nothing, Global.System.Data.MappingType.Element))
             MyBase.Columns.Add(New Global.System.Data.DataColumn("사원ID", GetType(String), Nothing, Global.System.Data.MappingType.Element))
@@ -767,14 +743,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 사용자검색Row
-            Get
-                Return CType(Me.Rows(index),사용자검색Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("사원ID", GetType(String), Nothing, Global.System.Data.MappingType.Element))
             MyBase.Columns.Add(New Global.System.Data.DataColumn("사원명", GetType(String), Nothing, Global.System.Data.MappingType.Element))
@@ -822,14 +790,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 계정목록Row
-            Get
-                Return CType(Me.Rows(index),계정목록Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -881,14 +841,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 그룹목록Row
-            Get
-                Return CType(Me.Rows(index),그룹목록Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("그룹명", GetType(String), Nothing, Global.System.Data.MappingType.Element))
         End Sub
@@ -934,14 +886,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 아이템목록Row
-            Get
-                Return CType(Me.Rows(index),아이템목록Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -993,14 +937,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 구분1목록Row
-            Get
-                Return CType(Me.Rows(index),구분1목록Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("구분1", GetType(String), Nothing, Global.System.Data.MappingType.Element))
         End Sub
@@ -1046,14 +982,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 구분2목록Row
-            Get
-                Return CType(Me.Rows(index),구분2목록Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -1105,14 +1033,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 구분3목록Row
-            Get
-                Return CType(Me.Rows(index),구분3목록Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("구분3", GetType(String), Nothing, Global.System.Data.MappingType.Element))
         End Sub
@@ -1158,14 +1078,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As QCAS_불량유형Row
-            Get
-                Return CType(Me.Rows(index),QCAS_불량유형Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -1217,14 +1129,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As QCAS_처리방법Row
-            Get
-                Return CType(Me.Rows(index),QCAS_처리방법Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("AS처리방법유형", GetType(String), Nothing, Global.System.Data.MappingType.Element))
         End Sub
@@ -1270,14 +1174,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 현장Row
-            Get
-                Return CType(Me.Rows(index),현장Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -1336,14 +1232,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As ClientInfoList_MechRow
-            Get
-                Return CType(Me.Rows(index),ClientInfoList_MechRow)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -1416,14 +1304,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As ClientInfoList_MeipRow
-            Get
-                Return CType(Me.Rows(index),ClientInfoList_MeipRow)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("업체코드", GetType(String), Nothing, Global.System.Data.MappingType.Element))
             MyBase.Columns.Add(New Global.System.Data.DataColumn("업체명", GetType(String), Nothing, Global.System.Data.MappingType.Element))
@@ -1486,14 +1366,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 미수금Row
-            Get
-                Return CType(Me.Rows(index),미수금Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("MISU", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element))
         End Sub
@@ -1542,14 +1414,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 미지급Row
-            Get
-                Return CType(Me.Rows(index),미지급Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("MISU", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element))
         End Sub
@@ -1595,14 +1459,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 일매출리스트Row
-            Get
-                Return CType(Me.Rows(index),일매출리스트Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -1659,14 +1515,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 매출디테일Row
-            Get
-                Return CType(Me.Rows(index),매출디테일Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -1727,14 +1575,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 매출공제일리스트Row
-            Get
-                Return CType(Me.Rows(index),매출공제일리스트Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("전표번호", GetType(String), Nothing, Global.System.Data.MappingType.Element))
             MyBase.Columns.Add(New Global.System.Data.DataColumn("업체명", GetType(String), Nothing, Global.System.Data.MappingType.Element))
@@ -1787,14 +1627,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 매입공제일리스트Row
-            Get
-                Return CType(Me.Rows(index),매입공제일리스트Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -1853,14 +1685,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 일안정기사용리스트Row
-            Get
-                Return CType(Me.Rows(index),일안정기사용리스트Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("전표번호", GetType(String), Nothing, Global.System.Data.MappingType.Element))
             MyBase.Columns.Add(New Global.System.Data.DataColumn("부서ID", GetType(String), Nothing, Global.System.Data.MappingType.Element))
@@ -1908,14 +1732,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 일구매리스트Row
-            Get
-                Return CType(Me.Rows(index),일구매리스트Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -1967,14 +1783,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 구매디테일Row
-            Get
-                Return CType(Me.Rows(index),구매디테일Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -2033,14 +1841,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 일생산의뢰리스트Row
-            Get
-                Return CType(Me.Rows(index),일생산의뢰리스트Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("전표번호", GetType(String), Nothing, Global.System.Data.MappingType.Element))
             MyBase.Columns.Add(New Global.System.Data.DataColumn("업체코드", GetType(String), Nothing, Global.System.Data.MappingType.Element))
@@ -2092,14 +1892,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 생산의뢰디테일Row
-            Get
-                Return CType(Me.Rows(index),생산의뢰디테일Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -2156,14 +1948,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 일생산완료리스트Row
-            Get
-                Return CType(Me.Rows(index),일생산완료리스트Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("전표번호", GetType(String), Nothing, Global.System.Data.MappingType.Element))
             MyBase.Columns.Add(New Global.System.Data.DataColumn("생산의뢰전표번호", GetType(String), Nothing, Global.System.Data.MappingType.Element))
@@ -2212,14 +1996,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 생산완료디테일Row
-            Get
-                Return CType(Me.Rows(index),생산완료디테일Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -2278,14 +2054,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 월간일별매출현황Row
-            Get
-                Return CType(Me.Rows(index),월간일별매출현황Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("일자", GetType(Date), Nothing, Global.System.Data.MappingType.Element))
             MyBase.Columns.Add(New Global.System.Data.DataColumn("전표수", GetType(Integer), Nothing, Global.System.Data.MappingType.Element))
@@ -2334,14 +2102,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 월간일별구매현황Row
-            Get
-                Return CType(Me.Rows(index),월간일별구매현황Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
@@ -2396,14 +2156,6 @@ Partial Public Class VELTAFEN21DBDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 월간일별생산의뢰현황Row
-            Get
-                Return CType(Me.Rows(index),월간일별생산의뢰현황Row)
-            End Get
-        End Property
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitClass()
             MyBase.Columns.Add(New Global.System.Data.DataColumn("일자", GetType(Date), Nothing, Global.System.Data.MappingType.Element))
             MyBase.Columns.Add(New Global.System.Data.DataColumn("전표수", GetType(Integer), Nothing, Global.System.Data.MappingType.Element))
@@ -2451,14 +2203,6 @@ Partial Public Class VELTAFEN21DBDataSet
             Me.InitClass
             Me.EndInit
         End Sub
-        
-        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
-        Public Default ReadOnly Property Item(ByVal index As Integer) As 월간일별생산완료현황Row
-            Get
-                Return CType(Me.Rows(index),월간일별생산완료현황Row)
-            End Get
-        End Property
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
