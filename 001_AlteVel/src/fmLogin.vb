@@ -71,7 +71,8 @@ Public Class fmLogin
             ' 권한 : TBL_USER_PERMISSION 의 열 이름이 StructureUserPermission 의 필드 이름과 같다. 행이 없으면 모두 False.
             Dim fields = GetType(StructureUserPermission).GetFields()
             Dim perm As DataRow = ReadRow(con, "SELECT " & String.Join(", ", fields.Select(Function(f) f.Name)) & " FROM TBL_USER_PERMISSION WHERE EMP_ID = @EMP_ID", Uid)
-            Dim p As Object = New StructureUserPermission()
+            ' ValueType, not Object: VB passes a copy of a boxed structure held in an Object, and SetValue would fill the copy.
+            Dim p As ValueType = New StructureUserPermission()
             For Each f In fields
                 f.SetValue(p, perm IsNot Nothing AndAlso Not IsDBNull(perm(f.Name)) AndAlso CBool(perm(f.Name)))
             Next

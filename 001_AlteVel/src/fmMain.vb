@@ -8,8 +8,7 @@ Public Class fmMain
     Private Sub fmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mnuViewToolbar.Checked = (Reg_Get_Value(REGKEY_REGISTRYPATH, REGKEY_APPNAME, REGKEY_VIEW_TOOLBAR, "1") = "1")
         tsButton.Visible = mnuViewToolbar.Checked
-        ' 거래처/업무종합 판은 자식 화면 자리(MdiClient)를 채우므로 그 앞에 둔다.
-        SplitContainer1.BringToFront()
+        Call fmMain_MdiChildActivate(sender, e)
 
         Call ClientListLoad()
         Call TotalInfoLoad()
@@ -23,9 +22,13 @@ Public Class fmMain
         fm.Activate()
     End Sub
 
-    ''' <summary>자식 화면이 떠 있는 동안은 그 자리를 가리는 거래처/업무종합 판을 숨긴다.</summary>
+    ''' <summary>
+    ''' 거래처/업무종합 판과 자식 화면 자리(MdiClient)는 같은 곳을 채운다. 자식 화면이 없으면 판을, 있으면 자식 화면을 보인다.
+    ''' </summary>
     Private Sub fmMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
-        SplitContainer1.Visible = (Me.ActiveMdiChild Is Nothing)
+        Dim noChild As Boolean = (Me.ActiveMdiChild Is Nothing)
+        SplitContainer1.Visible = noChild
+        Me.Controls.OfType(Of MdiClient)().First().Visible = Not noChild
     End Sub
 
     ''' <summary>F7 : 보이는 거래처 목록의 검색명으로. 자식 화면의 F7 은 그 화면의 것이다.</summary>

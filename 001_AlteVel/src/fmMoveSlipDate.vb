@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 ''' <summary>
 ''' 매출전표 날짜이동. formSendSlipType/formSendSlipNo/formSendSlipDate 를 받아 전표의 일자를 바꾸고,
-''' 성공하면 ReciveValue1 = 새 날짜, 취소하면 "".
+''' 전표번호도 옮길 달의 다음 번호로 바꾼다. 성공하면 ReciveValue1 = 새 전표번호, ReciveValue2 = 새 날짜, 취소하면 "".
 ''' </summary>
 Public Class fmMoveSlipDate
 
@@ -27,23 +27,37 @@ Public Class fmMoveSlipDate
             Exit Sub
         End If
 
+        ' 옮길 달의 다음 번호(yyMM####, 매출전표 저장과 같은 방식)로 머리와 내역의 전표번호를 함께 바꾼다.
+        Dim sql As String = "DECLARE @NEW_SLIP_NO NVARCHAR(50); " &
+            "SELECT @NEW_SLIP_NO = @YYMM + ISNULL(RIGHT(MAX([sale no]),4),'0000') + 1 FROM sale " &
+            "WHERE [sale no] >= @YYMM + '0000' AND [sale no] <= @YYMM + '9999'; " &
+            "UPDATE sale SET [sale no] = @NEW_SLIP_NO, 일자 = @일자 WHERE [sale no] = @SLIP_NO; " &
+            "UPDATE [sale-sub] SET [sale no] = @NEW_SLIP_NO WHERE [sale no] = @SLIP_NO; " &
+            "SELECT [sale no] FROM sale WHERE [sale no] = @NEW_SLIP_NO;"
+        Dim newSlipNo As Object
         Try
-            Using con As New SqlConnection(SqlConnectString.ConnectionString),
-                  cmd As New SqlCommand("UPDATE sale SET 일자 = @일자 WHERE [sale no] = @SLIP_NO", con)
-                cmd.Parameters.AddWithValue("@일자", dtMoveDate.Value.Date)
-                cmd.Parameters.AddWithValue("@SLIP_NO", formSendSlipNo)
+            Using con As New SqlConnection(SqlConnectString.ConnectionString)
                 con.Open()
-                If cmd.ExecuteNonQuery() <> 1 Then
-                    MessageBox.Show("이동할 전표가 없습니다.", "전표이동 실패", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    Exit Sub
-                End If
+                Using tran As SqlTransaction = con.BeginTransaction(), cmd As New SqlCommand(sql, con, tran)
+                    cmd.Parameters.AddWithValue("@YYMM", Format(dtMoveDate.Value, "yyMM"))
+                    cmd.Parameters.AddWithValue("@일자", dtMoveDate.Value.Date)
+                    cmd.Parameters.AddWithValue("@SLIP_NO", formSendSlipNo)
+                    newSlipNo = cmd.ExecuteScalar()
+                    If newSlipNo Is Nothing OrElse IsDBNull(newSlipNo) Then
+                        tran.Rollback()
+                        MessageBox.Show("이동할 전표가 없습니다.", "전표이동 실패", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
+                    End If
+                    tran.Commit()
+                End Using
             End Using
         Catch ex As Exception
             MessageBox.Show("전표이동이 실패하였습니다." & vbCrLf & ex.Message, "전표이동 실패", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
 
-        ReciveValue1 = dtMoveDate.Value.ToShortDateString
+        ReciveValue1 = CStr(newSlipNo)
+        ReciveValue2 = dtMoveDate.Value.ToShortDateString
         Call Me.Dispose()
     End Sub
 End Class

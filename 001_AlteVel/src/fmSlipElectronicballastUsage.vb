@@ -561,6 +561,9 @@ Public Class fmSlipElectronicballastUsage
 
     End Sub
     Private Sub SlipModeStatus(ByVal st As SlipEditStatType)
+        ' 수정중인 전표는 분홍, 새 전표는 흰 바탕으로 상태를 보인다.
+        lblSlipStatus.Text = IIf(st = SlipEditStatType.SlipModify, "전표수정중", "전표작성중")
+        lblSlipStatus.BackColor = IIf(st = SlipEditStatType.SlipModify, Color.Pink, Color.White)
     End Sub
     ''' <summary>
     ''' This leaves the header plus one blank detail row. Index 0 of the department combo is "미지정",

@@ -320,8 +320,8 @@ Partial Public Class fmSlipMech
             ' The default button is No, so pressing Enter keeps the current date.
             If MessageBox.Show("전표이동이 성공하였습니다." & vbCrLf & "변경된 날짜로 이동하시겠습니까?", "날짜 이동 확인", _
                                       MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
-                ' 변경된 전표번호를 리턴받아 해당 날짜의 전표를 리로드 
-                dtSlipDate.Value = ReciveValue1
+                ' 변경된 날짜(ReciveValue2)로 옮겨 해당 날짜의 전표를 리로드 
+                dtSlipDate.Value = ReciveValue2
             Else
                 ' 변경된 날짜로 이동하지 않았으면, 이동전 날짜 유지한 상태로
                 ' 일일 내역을 다시 리로드받게 하여 이동된 전표 리스트 제거 
@@ -342,6 +342,8 @@ Partial Public Class fmSlipMech
     End Sub
 
     Private Sub lblOption_DoubleClick(sender As System.Object, e As System.EventArgs) Handles lblOption.DoubleClick
+        pnlOption.Visible = True
+        pnlOption.BringToFront()
     End Sub
 
     Private Sub chkAutoPrint_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkAutoPrint.CheckedChanged

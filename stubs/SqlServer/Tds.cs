@@ -151,9 +151,10 @@ public sealed class Tds : IResultSink
         var prog = "Microsoft SQL Server";
         w.Write((byte)0xAD); w.Write((ushort)(1 + 4 + 1 + prog.Length * 2 + 4));
         w.Write((byte)1); w.Write(new byte[] { 0x74, 0, 0, 4 }); BVarChar(prog); w.Write(new byte[] { 16, 0, 0x07, 0xD0 });
-        EnvChange(4, () => { BVarChar("8000"); BVarChar("4096"); });
+        int size = Math.Clamp((int)BitConverter.ToUInt32(login, 8), 512, 32767);
+        EnvChange(4, () => { BVarChar(size.ToString()); BVarChar("4096"); });
         WriteDone(0xFD, 0, 0, 0);
-        Flush(); packetSize = 8000;
+        Flush(); packetSize = size;
     }
 
     void WriteDone(byte token, ushort status, ushort cmd, long count) { w.Write(token); w.Write(status); w.Write(cmd); w.Write(count); }

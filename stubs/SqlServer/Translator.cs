@@ -330,7 +330,7 @@ public sealed class Translator
                     {
                         var (sql, cols) = Query(ip.Subquery.QueryExpression, s);
                         lhs = v.T.IsDateLike ? $"tdk({v.Sql})" : v.T.IsString ? $"{v.Sql} COLLATE TSQL" : v.Sql;
-                        list = v.T.IsDateLike ? $"SELECT tdk(\"_in\".{Q(cols[0].Name ?? "_c0")}) FROM ({sql}) AS \"_in\"" : sql;
+                        list = v.T.IsDateLike ? $"SELECT tdk(\"_in\".{cols[0].Sql}) FROM ({sql}) AS \"_in\"" : sql;
                     }
                     else
                     {
@@ -383,9 +383,8 @@ public sealed class Translator
     string OrderItem(ExpressionWithSortOrder o, Scope s)
     {
         var (sql, t) = E(o.Expression, s);
-        if (o.Expression is IntegerLiteral) sql = o.Expression is IntegerLiteral il ? il.Value : sql;
-        else if (t.IsString) sql += " COLLATE TSQL";
-        else if (t.IsDateLike) sql = $"tdk({sql})";
+        if (o.Expression is not IntegerLiteral) // an integer is a select-list position
+            sql = t.IsString ? sql + " COLLATE TSQL" : t.IsDateLike ? $"tdk({sql})" : sql;
         return sql + (o.SortOrder == SortOrder.Descending ? " DESC" : "");
     }
 

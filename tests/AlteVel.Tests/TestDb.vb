@@ -2,14 +2,14 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Points 001 at the SQL stand-in that .ci/run has started on 127.0.0.1:1433 (through the program's
-''' own registry settings) and inserts test rows with keys of their own.
+''' Points 001 at the SQL stand-in that .ci/run has started on 127.0.0.1:1433 (SQL_PORT may name
+''' another port) through the program's own registry settings, and inserts test rows with keys of their own.
 ''' </summary>
 Friend Module TestDb
 
     Sub UseStandIn()
         Reg_Set_Value("SOFTWARE", REGKEY_APPNAME, "DATABASEPATH", "127.0.0.1")
-        Reg_Set_Value("SOFTWARE", REGKEY_APPNAME, "DATABASEPORT", "1433")
+        Reg_Set_Value("SOFTWARE", REGKEY_APPNAME, "DATABASEPORT", If(Environment.GetEnvironmentVariable("SQL_PORT"), "1433"))
     End Sub
 
     Function NewKey() As String
