@@ -172,7 +172,7 @@ Label_Next_Line:
     End Sub
 
     Private Sub btnConditionSave1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConditionSave1.Click, btnConditionSave2.Click, _
-       btnConditionSave3.Click, btnConditionSave4.Click, btnConditionSave5.Click, btnConditionSave6.Click, btnConditionSave7.Click, btnConditionSave9.Click, _
+       btnConditionSave3.Click, btnConditionSave4.Click, btnConditionSave5.Click, btnConditionSave6.Click, btnConditionSave7.Click, btnConditionSave8.Click, btnConditionSave9.Click, _
        btnConditionSave10.Click, btnConditionSave11.Click, btnConditionSave12.Click
 
         '레지스트리로 저장

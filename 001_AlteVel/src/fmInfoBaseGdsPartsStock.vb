@@ -165,7 +165,7 @@ Public Class fmInfoBaseGdsPartsStock
         fGrid.Cols("현재고").AllowEditing = False
         fGrid.Cols("수정재고").AllowEditing = True
 
-        fGrid.Cols("현재고").Style.BackColor = Color.LightGray
+        fGrid.Cols("현재고").StyleNew.BackColor = Color.LightGray
 
 
         fGrid.Cols("자재코드").Visible = False

@@ -195,7 +195,7 @@ Public Class fmInfoBaseGdsStock
         Me.fGrid.Cols("현재고").AllowEditing = False
         Me.fGrid.Cols("수정재고").AllowEditing = True
 
-        Me.fGrid.Cols("현재고").Style.BackColor = Color.LightGray
+        Me.fGrid.Cols("현재고").StyleNew.BackColor = Color.LightGray
 
         Me.fGrid.Cols("품목코드").Visible = False
 

@@ -8,7 +8,7 @@ Public Class fmMain
     Private Sub fmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mnuViewToolbar.Checked = (Reg_Get_Value(REGKEY_REGISTRYPATH, REGKEY_APPNAME, REGKEY_VIEW_TOOLBAR, "1") = "1")
         tsButton.Visible = mnuViewToolbar.Checked
-        Call fmMain_MdiChildActivate(sender, e)
+        Call MdiAreaShow(False)
 
         Call ClientListLoad()
         Call TotalInfoLoad()
@@ -16,24 +16,31 @@ Public Class fmMain
 
     ''' <summary>화면을 MDI 자식으로 띄운다. 기본 인스턴스를 쓰므로 이미 열려 있으면 그 화면이 앞으로 온다.</summary>
     Private Sub ShowMdiChild(ByVal fm As Form)
-        fm.MdiParent = Me
+        Call MdiAreaShow(True)
+        If fm.MdiParent Is Nothing Then
+            fm.MdiParent = Me
+            AddHandler fm.Disposed, AddressOf MdiChild_Disposed
+        End If
         fm.Show()
         If fm.WindowState = FormWindowState.Minimized Then fm.WindowState = FormWindowState.Normal
         fm.Activate()
     End Sub
 
-    ''' <summary>
-    ''' 거래처/업무종합 판과 자식 화면 자리(MdiClient)는 같은 곳을 채운다. 자식 화면이 없으면 판을, 있으면 자식 화면을 보인다.
-    ''' </summary>
-    Private Sub fmMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
-        Dim noChild As Boolean = (Me.ActiveMdiChild Is Nothing)
-        SplitContainer1.Visible = noChild
-        Me.Controls.OfType(Of MdiClient)().First().Visible = Not noChild
+    ''' <summary>마지막 자식 화면이 닫히면(화면들은 닫을 때 Dispose 한다) 거래처/업무종합 판을 다시 보인다.</summary>
+    Private Sub MdiChild_Disposed(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Me.IsDisposed Then Exit Sub
+        If Me.MdiChildren.All(Function(f) f Is sender OrElse f.IsDisposed) Then Call MdiAreaShow(False)
     End Sub
 
-    ''' <summary>F7 : 보이는 거래처 목록의 검색명으로. 자식 화면의 F7 은 그 화면의 것이다.</summary>
+    ''' <summary>거래처/업무종합 판과 자식 화면 자리(MdiClient)는 같은 곳을 채우므로 한쪽만 보인다.</summary>
+    Private Sub MdiAreaShow(ByVal bChild As Boolean)
+        SplitContainer1.Visible = Not bChild
+        Me.Controls.OfType(Of MdiClient)().First().Visible = bChild
+    End Sub
+
+    ''' <summary>F7 : 보이는 거래처 목록의 검색명으로. 자식 화면이 떠 있으면 F7 은 그 화면의 것이다.</summary>
     Private Sub fmMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If Me.ActiveMdiChild IsNot Nothing Then Exit Sub
+        If SplitContainer1.Visible = False Then Exit Sub
         Select Case e.KeyCode
             Case Keys.F7
                 Select Case tabClientType.SelectedIndex

@@ -58,6 +58,7 @@ Public Class fmMoveSlipDate
 
         ReciveValue1 = CStr(newSlipNo)
         ReciveValue2 = dtMoveDate.Value.ToShortDateString
+        Me.DialogResult = DialogResult.OK
         Call Me.Dispose()
     End Sub
 End Class

@@ -454,8 +454,8 @@ Public Class fmPrtPreviewSlipMech
             Exit Sub
         End If
         ' In preview mode, assigning Document makes the control render every page through
-        ' PrintPage, consuming PrtRdr. In direct mode the form prints and disposes itself without
-        ' being shown.
+        ' PrintPage, consuming PrtRdr. In direct mode the form prints and closes itself as soon as
+        ' it is shown.
         If PrintPreviewType = True Then
             prtPrevewCtrl.Document = prtDoc  '이 문장이 동작시 Document Print 메소드 실행됨.
         Else
@@ -468,7 +468,9 @@ Public Class fmPrtPreviewSlipMech
 
             End Try
 
-            Me.Dispose()
+            ' Load 중에는 닫지 못하므로(Mono) 창이 뜬 뒤 닫는다.
+            Me.DialogResult = DialogResult.OK
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Dispose))
         End If
     End Sub
 

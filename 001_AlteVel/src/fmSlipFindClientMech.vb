@@ -18,7 +18,9 @@ Public Class fmSlipFindClientMech
         If FindClientInfo(SendValue1) = 1 Then
             fGrid.Row = 1
             Call SetReciveValue()
-            Call Dispose()
+            ' Load 중에는 닫지 못하므로(Mono) 결과를 정하고 창이 뜬 뒤 닫는다.
+            Me.DialogResult = DialogResult.OK
+            Me.BeginInvoke(New MethodInvoker(AddressOf Dispose))
         End If
     End Sub
 
@@ -106,6 +108,7 @@ Public Class fmSlipFindClientMech
 
         Call InitReciveValue()
         Call SetReciveValue()
+        Me.DialogResult = DialogResult.OK
         Call Me.Dispose()
     End Sub
 

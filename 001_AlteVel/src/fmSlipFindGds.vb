@@ -39,8 +39,11 @@ Public Class fmSlipFindGds
             ElseIf (iRet = 0) Then
                 modGlobalFunction.InitReciveValue()
             ElseIf (iRet = 1) Then
+                fGrid.Row = 1
                 SetReciveValue()
-                MyBase.Dispose()
+                ' Load 중에는 닫지 못하므로(Mono) 결과를 정하고 창이 뜬 뒤 닫는다.
+                Me.DialogResult = DialogResult.OK
+                Me.BeginInvoke(New MethodInvoker(AddressOf MyBase.Dispose))
                 Return
             ElseIf (iRet > 1) Then
 
@@ -139,6 +142,7 @@ Public Class fmSlipFindGds
                 Case 1
                     InitGrid()
                     While OleRdr.Read
+                        fGrid.Rows.Add()
                         fGrid.SetData(fGrid.Rows.Count - 1, "품목코드", OleRdr.Item("품목코드"))
                         fGrid.SetData(fGrid.Rows.Count - 1, "품명", OleRdr.Item("품명"))
                         fGrid.SetData(fGrid.Rows.Count - 1, "특징", OleRdr.Item("특징"))
@@ -161,8 +165,6 @@ Public Class fmSlipFindGds
                         fGrid.SetData(fGrid.Rows.Count - 1, "재고유무", OleRdr.Item("재고유무"))
                         fGrid.SetData(fGrid.Rows.Count - 1, "단종여부", OleRdr.Item("단종여부"))
                         fGrid.SetData(fGrid.Rows.Count - 1, "포장수량", OleRdr.Item("포장수량"))
-
-                        fGrid.Rows.Add()
                     End While
                     OleRdr.Close()
                     fGrid.Focus()
@@ -240,6 +242,7 @@ Public Class fmSlipFindGds
 
         End Try
 
+        Me.DialogResult = DialogResult.OK
         MyBase.Dispose()
     End Sub
 

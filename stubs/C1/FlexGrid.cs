@@ -121,6 +121,9 @@ namespace C1.Win.C1FlexGrid
         {
             var rw = Rows[r]; var cl = Cols[c];
             if (r >= Rows.Fixed) value = Coerce(value, cl.DataType);
+            // Storing the value a cell already holds changes nothing and raises no CellChanged, so a
+            // handler that writes a computed cell of its own row does not call itself again.
+            if (Equals(GetData(r, c) is DBNull ? null : GetData(r, c), value)) return true;
             if (r == 0 && Rows.Fixed > 0) cl.caption = value?.ToString();
             else if (rw.data != null && cl.field != null)
             {

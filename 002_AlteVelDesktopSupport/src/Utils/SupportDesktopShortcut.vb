@@ -29,14 +29,10 @@ Public NotInheritable Class SupportDesktopShortcut
 
             Dim shortcutPath As String = Path.Combine(desktop, ShortcutFileName)
 
-            ' Late-bound COM through the WScript.Shell ProgID, so no interop assembly is
-            ' referenced.
-            Dim shellType As Type = Type.GetTypeFromProgID("WScript.Shell")
-            If shellType Is Nothing Then
-                Return "바로가기 생성 구성 요소(WScript.Shell)를 사용할 수 없습니다."
-            End If
-
-            Dim shell = Activator.CreateInstance(shellType)
+            ' Late-bound through the WScript.Shell ProgID with VB's CreateObject, so no interop
+            ' assembly is referenced.
+            Dim shell = CreateObject("WScript.Shell")
+            Dim shellType As Type = shell.GetType()
             ' CreateShortcut loads an existing .lnk at this path, so Save overwrites it.
             Dim shortcut = shellType.InvokeMember(
                 "CreateShortcut",
