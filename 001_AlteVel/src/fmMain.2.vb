@@ -264,12 +264,8 @@ Partial Public Class fmMain
                 ElseIf box.Text.Trim <> "" Then
                     Select Case listTable.Columns(col).DataType
                         Case GetType(Decimal)
-                            If Not IsNumeric(box.Text) Then
-                                MessageBox.Show(col & " 에는 숫자를 입력하세요.", "입력값 체크 오류", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                                box.Focus()
-                                Exit Function
-                            End If
-                            v = CDec(box.Text)
+                            ' 할인율, Vat 상자는 숫자형이라 숫자가 아닌 글은 상자를 떠날 때 이미 지워진다.
+                            If IsNumeric(box.Text) Then v = CDec(box.Text)
                         Case GetType(Date)
                             If Not IsDate(box.Text) Then
                                 MessageBox.Show(col & " 에는 날짜를 입력하세요.", "입력값 체크 오류", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

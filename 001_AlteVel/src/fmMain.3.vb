@@ -107,22 +107,22 @@ Partial Public Class fmMain
     '****************************************************************************************************************************************
     ' 날 → 그날의 전표 목록 → 전표 상세
     '****************************************************************************************************************************************
-    Private Sub fgrid월간매출현황_AfterRowColChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrid월간매출현황.AfterRowColChange, fgrid월간매출현황.Click
+    Private Sub fgrid월간매출현황_DayChosen(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrid월간매출현황.AfterRowColChange, fgrid월간매출현황.Click
         Call DayListFill(fgrid월간매출현황, pan매출현황, lbl매출Master, "매출현황", Me.VELTAFEN21DBDataSet.매출디테일,
                          Sub(d) Me.일매출리스트TableAdapter.Fill(Me.VELTAFEN21DBDataSet.일매출리스트, d.ToString("yyyy-MM-dd")))
     End Sub
 
-    Private Sub fgrid월간매입현황_AfterRowColChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrid월간매입현황.AfterRowColChange, fgrid월간매입현황.Click
+    Private Sub fgrid월간매입현황_DayChosen(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrid월간매입현황.AfterRowColChange, fgrid월간매입현황.Click
         Call DayListFill(fgrid월간매입현황, pan매입현황, lbl매입Master, "매입현황", Me.VELTAFEN21DBDataSet.구매디테일,
                          Sub(d) Me.일구매리스트TableAdapter.Fill(Me.VELTAFEN21DBDataSet.일구매리스트, d))
     End Sub
 
-    Private Sub fgrid월간생산의뢰현황_AfterRowColChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrid월간생산의뢰현황.AfterRowColChange, fgrid월간생산의뢰현황.Click
+    Private Sub fgrid월간생산의뢰현황_DayChosen(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrid월간생산의뢰현황.AfterRowColChange, fgrid월간생산의뢰현황.Click
         Call DayListFill(fgrid월간생산의뢰현황, pan생산의뢰현황, lbl생산의뢰Master, "생산의뢰현황", Me.VELTAFEN21DBDataSet.생산의뢰디테일,
                          Sub(d) Me.일생산의뢰리스트TableAdapter.Fill(Me.VELTAFEN21DBDataSet.일생산의뢰리스트, d))
     End Sub
 
-    Private Sub fgrid월간생산완료현황_AfterRowColChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrid월간생산완료현황.AfterRowColChange, fgrid월간생산완료현황.Click
+    Private Sub fgrid월간생산완료현황_DayChosen(ByVal sender As Object, ByVal e As System.EventArgs) Handles fgrid월간생산완료현황.AfterRowColChange, fgrid월간생산완료현황.Click
         Call DayListFill(fgrid월간생산완료현황, pan생산현황, lbl생산완료Master, "생산완료현황", Me.VELTAFEN21DBDataSet.생산완료디테일,
                          Sub(d) Me.일생산완료리스트TableAdapter.Fill(Me.VELTAFEN21DBDataSet.일생산완료리스트, d))
     End Sub

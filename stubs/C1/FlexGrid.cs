@@ -235,7 +235,8 @@ namespace C1.Win.C1FlexGrid
             var fixedCols = Cols.list.Take(Cols.Fixed).ToList();
             var rest = Cols.list.Skip(Cols.Fixed).Where(c => !bound.Contains(c)).ToList();
             Cols.list.Clear(); Cols.list.AddRange(fixedCols); Cols.list.AddRange(bound);
-            if (!AutoGenerateColumns) Cols.list.AddRange(rest);
+            // With no data fields yet (a BindingSource set before its own source), the designer's columns stay.
+            if (!AutoGenerateColumns || props.Count == 0) Cols.list.AddRange(rest);
             Cols.Renumber();
         }
 
