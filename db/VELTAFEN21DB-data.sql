@@ -81,14 +81,15 @@ INSERT INTO [dbo].[Supp모듈설정] ([회사Id], [모듈Id], [사용여부]) VA
     (1, N'recruit', 0), (1, N'learning', 0), (1, N'cert', 0), (1, N'selfsvc', 0), (1, N'payroll.link', 0);
 
 -- 002: attendance policy seed (ucAttendancePolicyPanel: 4.5-day week 09:00-18:00, lunch 12:30-13:30;
--- 연차 1 · 반차 0.5 · 1~7시간 0.125~0.875 · 경조 1; 1~2년 15일 … 21년 이상 25일). Policy Id 1.
+-- 반차 0.5 · 1~7시간 0.125~0.875 · 경조 1; 1~2년 15일 … 21년 이상 25일). Policy Id 1. 연차 is counted per hour
+-- (AttendanceDayExpand.MinutesToPolicyDays, 1시간=0.125일), so its fraction is 0.125.
 INSERT INTO [dbo].[SuppAtt정책]
     ([회사Id], [적용시작일], [근무제코드], [주근무일수], [기본출근시각], [기본퇴근시각], [점심시작시각], [점심종료시각], [사용여부], [비고])
 VALUES
     (1, '2000-01-01', N'Days4_5', 4.5, '09:00:00', '18:00:00', '12:30:00', '13:30:00', 1, N'');
 
 INSERT INTO [dbo].[SuppAtt종류환산] ([정책Id], [종류코드], [종류명], [일수환산], [정렬순서], [사용여부]) VALUES
-    (1, N'ANNUAL', N'연차',  1.000,  10, 1),
+    (1, N'ANNUAL', N'연차',  0.125,  10, 1),
     (1, N'HALF',   N'반차',  0.500,  20, 1),
     (1, N'H1',     N'1시간', 0.125,  30, 1),
     (1, N'H2',     N'2시간', 0.250,  40, 1),

@@ -635,7 +635,7 @@ CREATE TABLE [dbo].[SuppAtt신청] (
     [조직명소냅]   NVARCHAR(100)  NULL,
     [이름스냅]     NVARCHAR(50)   NULL,
     [사용Id]       BIGINT         NULL,
-    [비고]         NVARCHAR(1000) NULL,
+    [비고]         NVARCHAR(1000) NULL CONSTRAINT [DF_SuppAtt신청_비고] DEFAULT N'',
     [등록일시]     DATETIME2      NOT NULL CONSTRAINT [DF_SuppAtt신청_등록일시] DEFAULT SYSUTCDATETIME(),
     [확정일시]     DATETIME2      NULL,
     [확정직원Id]   BIGINT         NULL,

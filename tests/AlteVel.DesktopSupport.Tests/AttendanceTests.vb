@@ -15,6 +15,15 @@ Public Class AttendanceTests
         End Get
     End Property
 
+    ''' <summary>Next year: cancels need a start of today or later, and service years count to its 31 Dec.</summary>
+    Friend Shared ReadOnly Y As Integer = Date.Today.Year + 1
+
+    ''' <summary>The first Monday of the month in year Y.</summary>
+    Friend Shared Function Monday(month As Integer) As Date
+        Dim d As New Date(Y, month, 1)
+        Return d.AddDays((8 - d.DayOfWeek) Mod 7)
+    End Function
+
     ''' <summary>Saves a new policy for a new company id; returns the company id.</summary>
     Private Shared Function NewPolicyCompany(fractions As (String, String, Decimal)(), bands As (Integer, String, Decimal)()) As Long
         TestDb.UseStandIn()
@@ -66,19 +75,20 @@ Public Class AttendanceTests
         SignInAdmin()
         Dim emp = NewEmployee("김수명", #2020-03-02#)
         ' Friday 14:00 to Monday 18:00: half a day, the weekend skipped, a whole day.
-        Dim id = Submitted(emp, "ANNUAL", "연차", 1.5D, #2027-03-05 14:00#, #2027-03-08 18:00#)
+        Dim fri = Monday(3).AddDays(4), mon = fri.AddDays(3)
+        Dim id = Submitted(emp, "ANNUAL", "연차", 1.5D, fri.AddHours(14), mon.AddHours(18))
         Assert.Equal("Submitted", CStr(AttendanceRequestQueries.LoadById(C, id)("상태")))
 
         Dim r = AttendanceRequestQueries.Confirm(C, 1, id)
         Assert.True(r.Success, r.ErrorMessage)
-        Assert.Equal({"03-05 0.500 o", "03-08 1.000 o"}, Ledger(emp, 2027))
+        Assert.Equal({$"{fri:MM-dd} 0.500 o", $"{mon:MM-dd} 1.000 o"}, Ledger(emp, Y))
         Assert.Equal("Confirmed", CStr(AttendanceRequestQueries.LoadById(C, id)("상태")))
-        Assert.Equal(-1.5D, AttendanceUsageQueries.GetRemainDays(C, emp, 2027))
+        Assert.Equal(-1.5D, AttendanceUsageQueries.GetRemainDays(C, emp, Y))
 
-        Assert.Equal("취소사유를 입력하세요.", AttendanceRequestQueries.RequestCancel(C, 1, id, #2027-03-08#, " ", "").ErrorMessage)
-        Assert.True(AttendanceRequestQueries.RequestCancel(C, 1, id, #2027-03-08#, "일정 변경", "").Success)
+        Assert.Equal("취소사유를 입력하세요.", AttendanceRequestQueries.RequestCancel(C, 1, id, mon, " ", "").ErrorMessage)
+        Assert.True(AttendanceRequestQueries.RequestCancel(C, 1, id, mon, "일정 변경", "").Success)
         Assert.True(AttendanceRequestQueries.ConfirmCancel(C, 1, id).Success)
-        Assert.Equal({"03-05 0.500 o", "03-08 1.000 x"}, Ledger(emp, 2027))
+        Assert.Equal({$"{fri:MM-dd} 0.500 o", $"{mon:MM-dd} 1.000 x"}, Ledger(emp, Y))
         Assert.Equal("PartialCancelled", CStr(AttendanceRequestQueries.LoadById(C, id)("상태")))
     End Sub
 
@@ -86,17 +96,18 @@ Public Class AttendanceTests
     Public Sub RejectWritesNoLedgerAndOverlapIsRefused()
         SignInAdmin()
         Dim emp = NewEmployee("이반려", #2021-01-04#)
-        Dim id = Submitted(emp, "ANNUAL", "연차", 1D, #2027-04-05 09:00#, #2027-04-05 18:00#)
+        Dim mon = Monday(4)
+        Dim id = Submitted(emp, "ANNUAL", "연차", 1D, mon.AddHours(9), mon.AddHours(18))
         Dim other As Long
-        Dim overlap = AttendanceRequestQueries.SaveDraft(C, emp, 0, "ANNUAL", "연차", 0.5D, #2027-04-05 14:00#, #2027-04-05 18:00#, "", "", other)
+        Dim overlap = AttendanceRequestQueries.SaveDraft(C, emp, 0, "ANNUAL", "연차", 0.5D, mon.AddHours(14), mon.AddHours(18), "", "", other)
         Assert.StartsWith("해당 기간과 시간에 이미 작성되거나 사용된 근태계가 있습니다.", overlap.ErrorMessage)
         Assert.Equal("종료가 시작보다 빠를 수 없습니다.",
-                     AttendanceRequestQueries.SaveDraft(C, emp, 0, "ANNUAL", "연차", 1D, #2027-04-06 18:00#, #2027-04-06 09:00#, "", "", other).ErrorMessage)
+                     AttendanceRequestQueries.SaveDraft(C, emp, 0, "ANNUAL", "연차", 1D, mon.AddDays(1).AddHours(18), mon.AddDays(1).AddHours(9), "", "", other).ErrorMessage)
 
         Assert.True(AttendanceRequestQueries.Reject(C, 1, id, "날짜 확인").Success)
         Dim row = AttendanceRequestQueries.LoadById(C, id)
         Assert.Equal({"Rejected", "날짜 확인"}, {CStr(row("상태")), CStr(row("비고"))})
-        Assert.Empty(Ledger(emp, 2027))
+        Assert.Empty(Ledger(emp, Y))
         Assert.Equal("제출된 근태계만 결재완료할 수 있습니다.", AttendanceRequestQueries.Confirm(C, 1, id).ErrorMessage)
     End Sub
 
@@ -104,42 +115,44 @@ Public Class AttendanceTests
     Public Sub CorrectionRewritesLedgerAndLogsTheChange()
         SignInAdmin()
         Dim emp = NewEmployee("박정정", #2019-05-20#)
-        Dim id = Submitted(emp, "ANNUAL", "연차", 2D, #2027-05-10 09:00#, #2027-05-11 18:00#)
+        Dim mon = Monday(5)
+        Dim id = Submitted(emp, "ANNUAL", "연차", 2D, mon.AddHours(9), mon.AddDays(1).AddHours(18))
         Assert.True(AttendanceRequestQueries.Confirm(C, 1, id).Success)
 
         Dim r = AttendanceRequestQueries.CorrectConfirmedRequest(C, 1, id, "ANNUAL", "연차", 0.125D,
-                                                                 #2027-05-12 09:00#, #2027-05-12 11:00#, "병원", "날짜 착오", "")
+                                                                 mon.AddDays(2).AddHours(9), mon.AddDays(2).AddHours(11), "병원", "날짜 착오", "")
         Assert.True(r.Success, r.ErrorMessage)
-        Assert.Equal({"05-10 1.000 x", "05-11 1.000 x", "05-12 0.250 o"}, Ledger(emp, 2027))
+        Assert.Equal({$"{mon:MM-dd} 1.000 x", $"{mon.AddDays(1):MM-dd} 1.000 x", $"{mon.AddDays(2):MM-dd} 0.250 o"}, Ledger(emp, Y))
         Dim row = AttendanceRequestQueries.LoadById(C, id)
         Assert.Equal(0.25D, CDec(row("일수")))
         Dim log = AttendanceRequestQueries.LoadDateCorrectionsAll(C).Rows.Cast(Of DataRow)().Single(Function(h) CLng(h("신청Id")) = id)
         Assert.Equal("날짜 착오", CStr(log("정정사유")))
         Assert.Equal(2D, CDec(log("이전일수")))
         Assert.Equal("정정사유를 입력하세요.",
-                     AttendanceRequestQueries.CorrectConfirmedRequest(C, 1, id, "ANNUAL", "연차", 0.125D, #2027-05-12 09:00#, #2027-05-12 11:00#, "", "", "").ErrorMessage)
+                     AttendanceRequestQueries.CorrectConfirmedRequest(C, 1, id, "ANNUAL", "연차", 0.125D, mon.AddHours(9), mon.AddHours(11), "", "", "").ErrorMessage)
     End Sub
 
     <Fact>
     Public Sub YearGrantSingleBatchAndPolicyBands()
         TestDb.UseStandIn()
-        Dim a = NewEmployee("최부여", #2015-06-01#)
-        Dim b = NewEmployee("정일괄", #2025-02-01#)
-        Assert.True(AttendanceUsageQueries.SaveYearGrant(C, a, 2027, 10D, 1D, 0.5D, "개별").Success)
-        Assert.True(AttendanceUsageQueries.SaveYearGrantBatch(C, 2027, New List(Of Long) From {a, b}, 15D, 0D, 2D, "일괄").Success)
-        Dim grants = AttendanceUsageQueries.LoadGrantListForYear(C, 2027).Rows.Cast(Of DataRow)()
+        Dim hireA As New Date(Y - 12, 6, 1), hireB As New Date(Y - 2, 2, 1)
+        Dim a = NewEmployee("최부여", hireA)
+        Dim b = NewEmployee("정일괄", hireB)
+        Assert.True(AttendanceUsageQueries.SaveYearGrant(C, a, Y, 10D, 1D, 0.5D, "개별").Success)
+        Assert.True(AttendanceUsageQueries.SaveYearGrantBatch(C, Y, New List(Of Long) From {a, b}, 15D, 0D, 2D, "일괄").Success)
+        Dim grants = AttendanceUsageQueries.LoadGrantListForYear(C, Y).Rows.Cast(Of DataRow)()
         Dim ga = grants.Single(Function(g) CLng(g("Id")) = a)
         Assert.Equal({15D, 0D, 2D, 17D}, {CDec(ga("부여일수")), CDec(ga("추가부여일수")), CDec(ga("이월일수")), CDec(ga("잔여근태일"))})
         Assert.Equal("일괄", CStr(ga("비고")))
 
-        ' Tenure on 1 Jan 2027: 11 years (band 11–12: 20 days) and 1 year (band 1–2: 15 days).
+        ' Tenure on 1 Jan of Y: 11 years (band 11–12: 20 days) and 1 year (band 1–2: 15 days).
         Dim lines As New List(Of AttendanceUsageQueries.YearGrantLine)
-        For Each e In {(a, #2015-06-01#), (b, #2025-02-01#)}
-            lines.Add(New AttendanceUsageQueries.YearGrantLine(e.Item1, AttendancePolicyQueries.ResolveGrantDays(C, e.Item2, 2027).Value, 0D, 0D, "정책"))
+        For Each e In {(a, hireA), (b, hireB)}
+            lines.Add(New AttendanceUsageQueries.YearGrantLine(e.Item1, AttendancePolicyQueries.ResolveGrantDays(C, e.Item2, Y).Value, 0D, 0D, "정책"))
         Next
-        Assert.True(AttendanceUsageQueries.SaveYearGrantLines(C, 2027, lines).Success)
-        Assert.Equal(20D, CDec(AttendanceUsageQueries.LoadYearSummary(C, a, 2027)("부여일수")))
-        Assert.Equal(15D, CDec(AttendanceUsageQueries.LoadYearSummary(C, b, 2027)("부여일수")))
+        Assert.True(AttendanceUsageQueries.SaveYearGrantLines(C, Y, lines).Success)
+        Assert.Equal(20D, CDec(AttendanceUsageQueries.LoadYearSummary(C, a, Y)("부여일수")))
+        Assert.Equal(15D, CDec(AttendanceUsageQueries.LoadYearSummary(C, b, Y)("부여일수")))
         Assert.Equal("연도가 올바르지 않습니다.", AttendanceUsageQueries.SaveYearGrant(C, a, 1999, 1D, 0D, 0D, "").ErrorMessage)
     End Sub
 
@@ -147,18 +160,19 @@ Public Class AttendanceTests
     Public Sub ManualAdjustmentAddAndDeleteReopensTheRequest()
         SignInAdmin()
         Dim emp = NewEmployee("한수동", #2022-07-01#)
-        Assert.True(AttendanceUsageQueries.SaveYearGrant(C, emp, 2027, 15D, 0D, 0D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, #2027-06-01#, "ANNUAL", "연차", 1D, "[수동조정] 추가").Success)
-        Assert.Equal(14D, AttendanceUsageQueries.GetRemainDays(C, emp, 2027))
-        Assert.Equal("일수는 0 초과 31 이하입니다.", AttendanceUsageQueries.InsertUsage(C, emp, #2027-06-02#, "ANNUAL", "연차", 0D, "").ErrorMessage)
+        Assert.True(AttendanceUsageQueries.SaveYearGrant(C, emp, Y, 15D, 0D, 0D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 6, 1), "ANNUAL", "연차", 1D, "[수동조정] 추가").Success)
+        Assert.Equal(14D, AttendanceUsageQueries.GetRemainDays(C, emp, Y))
+        Assert.Equal("일수는 0 초과 31 이하입니다.", AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 6, 2), "ANNUAL", "연차", 0D, "").ErrorMessage)
 
-        Dim id = Submitted(emp, "ANNUAL", "연차", 1D, #2027-06-03 09:00#, #2027-06-03 18:00#)
+        Dim mon = Monday(6)
+        Dim id = Submitted(emp, "ANNUAL", "연차", 1D, mon.AddHours(9), mon.AddHours(18))
         Assert.True(AttendanceRequestQueries.Confirm(C, 1, id).Success)
-        Dim usages = AttendanceUsageQueries.LoadUsages(C, emp, 2027).Rows.Cast(Of DataRow)().ToList()
+        Dim usages = AttendanceUsageQueries.LoadUsages(C, emp, Y).Rows.Cast(Of DataRow)().ToList()
         Assert.True(AttendanceUsageQueries.DeleteUsage(C, CLng(usages(0)("Id"))).Success)
         Assert.True(AttendanceUsageQueries.DeleteUsage(C, CLng(usages(1)("Id"))).Success)
 
-        Assert.Empty(Ledger(emp, 2027))
+        Assert.Empty(Ledger(emp, Y))
         Assert.Equal("Submitted", CStr(AttendanceRequestQueries.LoadById(C, id)("상태")))
     End Sub
 
@@ -166,25 +180,26 @@ Public Class AttendanceTests
     Public Sub MonthAndYearSheetsSumDeductingUsage()
         TestDb.UseStandIn()
         Dim emp = NewEmployee("윤현황", #2018-01-15#)
-        Assert.True(AttendanceUsageQueries.SaveYearGrant(C, emp, 2027, 18D, 1D, 2D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, #2027-07-05#, "ANNUAL", "연차", 1D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, #2027-07-05#, "OTHER", "기타", 0.1D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, #2027-07-20#, "ANNUAL", "연차", 0.5D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, #2027-07-21#, "FAMILY", "경조", 1D, "", False).Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, #2027-09-01#, "ANNUAL", "연차", 2D, "").Success)
+        Assert.True(AttendanceUsageQueries.SaveYearGrant(C, emp, Y, 18D, 1D, 2D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 7, 5), "ANNUAL", "연차", 1D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 7, 5), "OTHER", "기타", 0.1D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 7, 20), "ANNUAL", "연차", 0.5D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 7, 21), "FAMILY", "경조", 1D, "", False).Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 9, 1), "ANNUAL", "연차", 2D, "").Success)
 
-        Dim month = AttendanceUsageQueries.LoadStatusSheet(C, 2027, 7).Rows.Cast(Of DataRow)().Single(Function(x) CLng(x("Id")) = emp)
+        Dim month = AttendanceUsageQueries.LoadStatusSheet(C, Y, 7).Rows.Cast(Of DataRow)().Single(Function(x) CLng(x("Id")) = emp)
         Assert.Equal(1.1D, CDec(month("D05")))
         Assert.Equal(0.5D, CDec(month("D20")))
         Assert.True(IsDBNull(month("D21")))
         Assert.Equal(1.6D, CDec(month("월합계")))
         Assert.Equal({3.6D, 21D, 17.4D, 2D}, {CDec(month("사용일수")), CDec(month("사용가능연차")), CDec(month("잔여연차")), CDec(month("전년이월"))})
 
-        Dim year = AttendanceUsageQueries.LoadStatusYearSheet(C, 2027).Rows.Cast(Of DataRow)().Single(Function(x) CLng(x("Id")) = emp)
+        Dim year = AttendanceUsageQueries.LoadStatusYearSheet(C, Y).Rows.Cast(Of DataRow)().Single(Function(x) CLng(x("Id")) = emp)
         Assert.Equal(1.6D, CDec(year("M07")))
         Assert.Equal(2D, CDec(year("M09")))
         Assert.Equal(3.6D, CDec(year("년합계")))
-        Assert.Equal(9.9D, CDec(year("근속년수")))
+        ' Eleven months past the January hire anniversary, counted to 31 Dec of Y.
+        Assert.Equal(Y - 2018 + 0.9D, CDec(year("근속년수")))
     End Sub
 
     <Fact>
