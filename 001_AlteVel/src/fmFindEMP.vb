@@ -36,7 +36,7 @@ Public Class fmFindEMP
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect.Click
@@ -51,7 +51,7 @@ Public Class fmFindEMP
 
         End Try
 
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub SetReciveValue()

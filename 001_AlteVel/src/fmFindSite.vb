@@ -137,7 +137,7 @@ Public Class fmFindSite
 
     Private Sub btnExit_Click(sender As System.Object, e As System.EventArgs) Handles btnExit.Click
         Call InitReciveValue()
-        Call Me.Dispose()
+        Call Me.Close() : Call Me.Dispose()
     End Sub
 
     Private Sub btnFind_Click(sender As System.Object, e As System.EventArgs) Handles btnFind.Click
@@ -167,7 +167,7 @@ Public Class fmFindSite
         End Try
 
 
-        Call Me.Dispose()
+        Call Me.Close() : Call Me.Dispose()
 
     End Sub
 

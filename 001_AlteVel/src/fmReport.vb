@@ -23,11 +23,11 @@ Public Class fmReport
     Select Case e.KeyCode
       Case Keys.Escape
         e.Handled = True
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
       Case Keys.Enter
         e.Handled = True
         Call ManualPrint()
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Select
   End Sub
 

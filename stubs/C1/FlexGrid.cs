@@ -104,17 +104,17 @@ namespace C1.Win.C1FlexGrid
             return i;
         }
 
+        /// <summary>A bound cell gives its data's value as it is, DBNull for a null field.</summary>
         public object GetData(int r, int c)
         {
             var rw = Rows[r]; var cl = Cols[c];
             if (r == 0 && Rows.Fixed > 0) return cl.caption;
-            if (rw.data != null && cl.field != null)
-            {
-                var v = props[cl.field]?.GetValue(rw.data);
-                return v is DBNull ? null : v;
-            }
+            if (rw.data != null && cl.field != null) return props[cl.field]?.GetValue(rw.data);
             return rw.values != null && rw.values.TryGetValue(cl, out var x) ? x : null;
         }
+
+        /// <summary>The cell's value for drawing, sorting and totals: null where the data holds DBNull.</summary>
+        internal object CellValue(int r, int c) => GetData(r, c) is DBNull ? null : GetData(r, c);
 
         /// <summary>Stores a value; in a scrollable cell it is first converted to the column's DataType where it can be.</summary>
         public bool SetData(int r, int c, object value)
@@ -123,7 +123,7 @@ namespace C1.Win.C1FlexGrid
             if (r >= Rows.Fixed) value = Coerce(value, cl.DataType);
             // Storing the value a cell already holds changes nothing and raises no CellChanged, so a
             // handler that writes a computed cell of its own row does not call itself again.
-            if (Equals(GetData(r, c) is DBNull ? null : GetData(r, c), value)) return true;
+            if (Equals(CellValue(r, c), value)) return true;
             if (r == 0 && Rows.Fixed > 0) cl.caption = value?.ToString();
             else if (rw.data != null && cl.field != null)
             {
@@ -158,7 +158,7 @@ namespace C1.Win.C1FlexGrid
         /// <summary>The text the cell shows: its value formatted by the cell's or the column's format.</summary>
         internal string GetDataDisplay(int r, int c)
         {
-            var v = GetData(r, c);
+            var v = CellValue(r, c);
             if (v == null) return "";
             if (v is bool && r >= Rows.Fixed) return "";
             string fmt = r >= Rows.Fixed ? (Rows[r].GetCellStyle(Cols[c], false)?.format ?? Cols[c].Format) : null;
@@ -178,7 +178,7 @@ namespace C1.Win.C1FlexGrid
         {
             if (r < Rows.Fixed) return false;
             var t = Cols[c].DataType;
-            return (t != null ? (Nullable.GetUnderlyingType(t) ?? t) == typeof(bool) : GetData(r, c) is bool);
+            return (t != null ? (Nullable.GetUnderlyingType(t) ?? t) == typeof(bool) : CellValue(r, c) is bool);
         }
 
         public CellRange GetCellRange(int r, int c) => new CellRange(this, r, c, r, c);
@@ -576,7 +576,7 @@ namespace C1.Win.C1FlexGrid
             var inner = Rectangle.Inflate(rect, -2, 0);
             if (IsCheckCell(r, c))
             {
-                var v = GetData(r, c);
+                var v = CellValue(r, c);
                 int sz = Math.Min(13, rect.Height - 2);
                 var a = st.TextAlign;
                 int x = a <= TextAlignEnum.LeftBottom ? inner.X : a >= TextAlignEnum.RightTop && a <= TextAlignEnum.RightBottom ? inner.Right - sz : rect.X + (rect.Width - sz) / 2;
@@ -588,7 +588,7 @@ namespace C1.Win.C1FlexGrid
                 var align = st.TextAlign;
                 if (align >= TextAlignEnum.GeneralTop)
                 {
-                    bool num = r >= Rows.Fixed && (IsNumeric(Cols[c].DataType) || GetData(r, c) is IConvertible cv && IsNumeric(cv.GetType()));
+                    bool num = r >= Rows.Fixed && (IsNumeric(Cols[c].DataType) || CellValue(r, c) is IConvertible cv && IsNumeric(cv.GetType()));
                     align = (num ? TextAlignEnum.RightTop : TextAlignEnum.LeftTop) + (align - TextAlignEnum.GeneralTop);
                 }
                 using (var sf = new StringFormat())
@@ -833,7 +833,7 @@ namespace C1.Win.C1FlexGrid
             StartEdit?.Invoke(this, e);
             if (e.Cancel) return false;
             editing = true; editRow = r; editCol = c;
-            string list = ComboListOf(c), text = Convert.ToString(GetData(r, c), CultureInfo.CurrentCulture);
+            string list = ComboListOf(c), text = Convert.ToString(CellValue(r, c), CultureInfo.CurrentCulture);
             if (list != null)
             {
                 comboEditor.Items.Clear();
@@ -929,7 +929,7 @@ namespace C1.Win.C1FlexGrid
             var v = new ValidateEditEventArgs(r, c);
             ValidateEdit?.Invoke(this, v);
             if (v.Cancel) return;
-            SetData(r, c, !(GetData(r, c) is bool b && b));
+            SetData(r, c, !(CellValue(r, c) is bool b && b));
             AfterEdit?.Invoke(this, new RowColEventArgs(r, c));
         }
 

@@ -68,7 +68,7 @@ namespace C1.Win.C1FlexGrid
                 var body = Rows.list.Skip(Rows.Fixed).Select((x, i) => (x, i)).ToList();
                 body.Sort((a, b) =>
                 {
-                    int k = CompareValues(GetData(a.x.Index, c), GetData(b.x.Index, c));
+                    int k = CompareValues(CellValue(a.x.Index, c), CellValue(b.x.Index, c));
                     return k != 0 ? (descending ? -k : k) : a.i.CompareTo(b.i);
                 });
                 Rows.list.RemoveRange(Rows.Fixed, body.Count);
@@ -194,7 +194,7 @@ namespace C1.Win.C1FlexGrid
                     if (capCol >= 0 && capCol < Cols.Count)
                         (node.values = new Dictionary<Column, object>())[Cols[capCol]] = groupOn < 0 ? caption : (caption + " " + key).Trim();
                 }
-                var nums = rows.Where(Shown).Select(x => GetData(x.Index, totalOn)).Where(v => v != null)
+                var nums = rows.Where(Shown).Select(x => CellValue(x.Index, totalOn)).Where(v => v != null)
                                .Select(v => decimal.TryParse(Convert.ToString(v, CultureInfo.CurrentCulture), NumberStyles.Any, CultureInfo.CurrentCulture, out var d) ? (decimal?)d : null)
                                .Where(d => d.HasValue).Select(d => d.Value).ToList();
                 object result;
@@ -219,7 +219,7 @@ namespace C1.Win.C1FlexGrid
             var cmp = caseSensitive ? StringComparison.CurrentCulture : StringComparison.CurrentCultureIgnoreCase;
             return Find(rowStart, wrap, r =>
             {
-                string v = Convert.ToString(GetData(r, col), CultureInfo.CurrentCulture) ?? "";
+                string v = Convert.ToString(CellValue(r, col), CultureInfo.CurrentCulture) ?? "";
                 return fullMatch ? string.Equals(v, text, cmp) : v.IndexOf(text ?? "", cmp) >= 0;
             });
         }
@@ -359,7 +359,7 @@ namespace C1.Win.C1FlexGrid
                 for (int j = 0; j < cols.Count; j++)
                 {
                     int r = rows[i], c = cols[j];
-                    var v = GetData(r, c);
+                    var v = CellValue(r, c);
                     bool isFixed = r < Rows.Fixed || c < Cols.Fixed;
                     if (v == null && !isFixed) continue;
                     var cell = xr.CreateCell(j);
