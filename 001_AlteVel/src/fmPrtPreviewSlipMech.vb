@@ -468,9 +468,9 @@ Public Class fmPrtPreviewSlipMech
 
             End Try
 
-            ' Load 중에는 닫지 못하므로(Mono) 창이 뜬 뒤 닫는다.
-            Me.DialogResult = DialogResult.OK
-            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Dispose))
+            ' Load 중에는 닫지 못하므로(Mono) 창이 뜬 뒤 닫기 버튼처럼 닫는다.
+            If Not Me.IsHandleCreated Then Me.CreateHandle()
+            Me.BeginInvoke(New MethodInvoker(Sub() btnExit_Click(Me, EventArgs.Empty)))
         End If
     End Sub
 
@@ -550,6 +550,8 @@ Public Class fmPrtPreviewSlipMech
         Catch ex As Exception
 
         End Try
+        ' 결과를 정해야 모달 창이 끝난다(Mono). 인쇄 버튼도 여기로 닫는다.
+        Me.DialogResult = DialogResult.Cancel
         Me.Dispose()
     End Sub
 

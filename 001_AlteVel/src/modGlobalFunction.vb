@@ -146,6 +146,8 @@ Module modGlobalFunction
                     sf.LineAlignment = StringAlignment.Far
             End Select
             If Not bWordWrap Then sf.FormatFlags = StringFormatFlags.NoWrap
+            ' NoClip: on Mono's print path a text's layout box otherwise stays as the clip for what follows.
+            sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.NoClip
             e.Graphics.DrawString(text, f, b, rect, sf)
         End Using
     End Sub

@@ -167,8 +167,12 @@ Public Class SlipTests
     <Fact>
     Public Sub AsReceiptIsSavedAndThenProcessedToComplete()
         UseStandIn()
+        ' The screen clears its defect-type and method lists to their first entry, so each holds one.
+        Scalar("INSERT INTO QCAS_불량유형 (불량유형) VALUES (@p0)", NewKey())
+        Scalar("INSERT INTO QCAS_처리방법 (AS처리방법유형) VALUES (@p0)", NewKey())
         Using fm As New fmSlipQcAs()
             fm.Show()
+            Run(fm, "InputDataClear")   ' the screen opens on the first listed receipt
             fm.txt현장담당자.Text = "담당" & NewKey()
             fm.txt현장담당자연락처.Text = "010-0000-0000"
             Assert.True(Run(fm, "SaveGds", EnumSaveType.TypeNewSave))
