@@ -673,6 +673,9 @@ namespace C1.Win.C1FlexGrid
             return base.IsInputKey(k);
         }
 
+        // Typed characters start the cell editor (OnKeyPress) instead of going to the form's mnemonics.
+        protected override bool IsInputChar(char c) => !char.IsControl(c) || base.IsInputChar(c);
+
         protected override void OnKeyDown(KeyEventArgs e)
         {
             base.OnKeyDown(e);
