@@ -148,6 +148,12 @@ Module modGlobalFunction
             If Not bWordWrap Then sf.FormatFlags = StringFormatFlags.NoWrap
             ' NoClip: on Mono's print path a text's layout box otherwise stays as the clip for what follows.
             sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.NoClip
+            ' Mono's printer surface (the one graphics whose visible clip reads empty) places text in points
+            ' whatever the PageUnit, so the box is given in points there.
+            If e.Graphics.VisibleClipBounds.IsEmpty Then
+                Dim k As Single = 72.0F / If(e.Graphics.PageUnit = GraphicsUnit.Pixel, e.Graphics.DpiX, 100.0F)
+                rect = New RectangleF(rect.X * k, rect.Y * k, rect.Width * k, rect.Height * k)
+            End If
             e.Graphics.DrawString(text, f, b, rect, sf)
         End Using
     End Sub
