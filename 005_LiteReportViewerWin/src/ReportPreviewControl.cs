@@ -903,6 +903,8 @@ public sealed class ReportPreviewControl : UserControl
         float mmH = (float)(setup.EffectiveHeight / 25.4 * gDpi);
         float bw = Math.Max(1f, e.PageBounds.Width / 100f * gDpi);
         float bh = Math.Max(1f, e.PageBounds.Height / 100f * gDpi);
+        // Mono reports portrait page bounds for a landscape page, which it still prints landscape.
+        if (e.PageSettings.Landscape && bw < bh) (bw, bh) = (bh, bw);
         // Scale never exceeds 1, so the report only shrinks to fit the paper bounds. Example: a
         // 210 mm wide page at 600 dpi needs about 4961 px; if the bounds give 4800 px, zoom is
         // about 0.97.
