@@ -14,7 +14,7 @@ Public Class fmMoveSlipDate
 
     Private Sub btnExit_Click(sender As System.Object, e As System.EventArgs) Handles btnExit.Click
         Call InitReciveValue()
-        Call Me.Dispose()
+        Call Me.Close() : Call Me.Dispose()
     End Sub
 
     Private Sub btnMove_Click(sender As System.Object, e As System.EventArgs) Handles btnMove.Click

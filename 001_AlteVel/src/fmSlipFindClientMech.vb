@@ -89,7 +89,7 @@ Public Class fmSlipFindClientMech
 
     Private Sub btnExit_Click(sender As System.Object, e As System.EventArgs) Handles btnExit.Click
         Call InitReciveValue()
-        Call Me.Dispose()
+        Call Me.Close() : Call Me.Dispose()
     End Sub
 
     Private Sub btnFind_Click(sender As System.Object, e As System.EventArgs) Handles btnFind.Click
