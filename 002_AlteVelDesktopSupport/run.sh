@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
 # Starts 002 the way its users start it: through the updater 003, which launches
 # AlteVel.DesktopSupport.exe /runmain from its DesktopSupport/ folder. Before that it starts the
-# SQL stand-in (stubs/SqlServer) with db/VELTAFEN21DB.sql and db/VELTAFEN21DB-data.sql unless
+# SQL stand-in (stubs/SqlServer) on db/VELTAFEN21DB.db, the database file 001 and 002 share (made
+# from db/VELTAFEN21DB.sql and db/VELTAFEN21DB-data.sql when it does not exist yet), unless
 # something already listens on 127.0.0.1:1433, and points HKCU\SOFTWARE\AlteVel at it.
 # Without a DISPLAY it runs under xvfb-run. Login: admin / 1111.
 set -euo pipefail
@@ -20,8 +21,10 @@ listening() { (exec 3<>"/dev/tcp/127.0.0.1/$port") 2>/dev/null; }
 if ! listening; then
     bash "$root/stubs/SqlServer/make-cert.sh"
     dotnet build "$root/stubs/SqlServer/SqlServer.csproj" -c Release -nologo -v q
-    dotnet "$root/stubs/SqlServer/bin/Release/net10.0/SqlServerStandIn.dll" --port "$port" --db "$run/VELTAFEN21DB.db" \
-        "$root/db/VELTAFEN21DB.sql" "$root/db/VELTAFEN21DB-data.sql" > "$run/sqlserver.log" 2>&1 &
+    db="$root/db/VELTAFEN21DB.db"
+    seed=(); [ -f "$db" ] || seed=("$root/db/VELTAFEN21DB.sql" "$root/db/VELTAFEN21DB-data.sql")
+    dotnet "$root/stubs/SqlServer/bin/Release/net10.0/SqlServerStandIn.dll" --port "$port" --db "$db" \
+        "${seed[@]}" > "$run/sqlserver.log" 2>&1 &
     sql=$!
     trap 'kill $sql' EXIT
     for _ in $(seq 120); do listening && break; sleep 1; done

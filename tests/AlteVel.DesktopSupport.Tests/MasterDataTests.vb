@@ -1,6 +1,9 @@
 Imports AlteVel.DesktopSupport
 Imports AlteVel.DesktopSupport.Auth
 Imports AlteVel.DesktopSupport.Core
+Imports AlteVel.DesktopSupport.Shell.Views
+Imports System.Reflection
+Imports System.Windows.Forms
 
 ''' <summary>The master-data jobs of 002 (employees, ERP accounts, organisations, partner owners, roles,
 ''' 매출처 search) through its own query classes, each test in a company id of its own.</summary>
@@ -60,6 +63,28 @@ Public Class MasterDataTests
         Assert.True(OrganizationQueries.UpdateOrganization(c, grandChild, top, "GRAND2", "손자", 5, False).Success)
         Dim row = OrganizationQueries.LoadOrganization(c, grandChild)
         Assert.Equal({CObj(top), "GRAND2", False}, {row("상위조직Id"), row("조직코드"), row("사용여부")})
+    End Sub
+
+    <Fact>
+    Public Sub OrganizationScreenSavesTheOrderTypedIntoANewUnit()
+        Dim c = NewCompany()
+        AppSession.SignIn(New SupportAuthResult With {.Success = True, .LoginId = "org.test", .CompanyId = c,
+                                                      .PermissionKeys = New List(Of String) From {"core.org"}})
+        Try
+            Using form As New Form(), view As New ucOrganizationMasterView()
+                Dim field = Function(name As String) GetType(ucOrganizationMasterView).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(view)
+                form.Controls.Add(view)
+                form.Show()
+                DirectCast(field("_btnNew"), Button).PerformClick()
+                DirectCast(field("_txtCode"), TextBox).Text = "SORT"
+                DirectCast(field("_txtName"), TextBox).Text = "정렬"
+                DirectCast(field("_numSort"), NumericUpDown).Text = "7"
+                DirectCast(field("_btnSave"), Button).PerformClick()
+            End Using
+            Assert.Equal(7L, TestDb.Scalar("SELECT 정렬순서 FROM dbo.[Supp조직] WHERE 회사Id = @p0 AND 조직코드 = N'SORT'", c))
+        Finally
+            AppSession.SignOut()
+        End Try
     End Sub
 
     <Fact>

@@ -432,6 +432,10 @@ Namespace Shell.Views
             Dim sel As OrgItem = TryCast(_cboParent.SelectedItem, OrgItem)
             If sel IsNot Nothing AndAlso sel.Id > 0 Then parentId = sel.Id
 
+            ' Mono's NumericUpDown takes the first text typed after it last wrote its own text (a new
+            ' unit's "0") for its own write and never parses it into Value; the box's text is what
+            ' the user sees, so Value is taken from it.
+            _numSort.Value = Math.Max(_numSort.Minimum, Math.Min(_numSort.Maximum, CDec(Val(_numSort.Text))))
             ' The control has no fraction digits by default and a maximum of 999999, so CInt
             ' cannot overflow here.
             Dim sort As Integer = CInt(_numSort.Value)
