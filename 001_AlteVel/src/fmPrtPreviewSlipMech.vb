@@ -391,6 +391,8 @@ Public Class fmPrtPreviewSlipMech
             End Try
             PrtRdr = Nothing
             LoadPrintDataReader(PrtRdr, PrintMakeQuery(SendValue2))
+            ' 미리보기 창이 문서에 걸어 둔 미리보기용 인쇄 방식(Mono) 대신 프린터로 보낸다.
+            prtDoc.PrintController = New System.Drawing.Printing.StandardPrintController
             prtDoc.Print()
             Try
                 prtDialog.Dispose()

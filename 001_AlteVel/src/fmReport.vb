@@ -79,7 +79,8 @@ Public Class fmReport
         '2. Direct Print - Hide Form
         Call ManualPrint()
         Me.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Dispose()
+        ' Load 중에는 닫지 못하므로(Mono) 창이 뜬 뒤 닫는다(FormClosed 가 Dispose 한다).
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
       End If
 
     Catch ex As Exception
@@ -127,11 +128,12 @@ Public Class fmReport
       '보고서 인쇄 - 프린터 선택 옵션 DISABLE 상태
     End If
 
+    ' 미리보기 창이 문서에 걸어 둔 미리보기용 인쇄 방식(Mono) 대신 프린터로 보낸다.
+    tcReport.Document.PrintController = New System.Drawing.Printing.StandardPrintController
     tcReport.Document.Print()
 
     Try
       dlgPrint.Dispose()
-      Me.Dispose()
     Catch ex As Exception
       '메시지 출력 생략
     End Try

@@ -870,12 +870,21 @@ public sealed class ReportPreviewControl : UserControl
             }
         }
 
-        doc.DefaultPageSettings.PaperSize = paper ?? new PaperSize("LiteReport", paperW, paperH);
-        doc.DefaultPageSettings.Landscape = landscape;
+        // Mono draws a landscape page on a landscape surface but also hands CUPS its landscape
+        // option, under which every page after the first comes out portrait, and its preview draws
+        // each page at the paper's own width and height; so on Mono a landscape page is printed
+        // upright on a custom paper as wide as the page.
+        bool turnPaper = landscape && Type.GetType("Mono.Runtime") != null;
+        doc.DefaultPageSettings.PaperSize = turnPaper ? new PaperSize("LiteReport", paperH, paperW) : paper ?? new PaperSize("LiteReport", paperW, paperH);
+        doc.DefaultPageSettings.Landscape = landscape && !turnPaper;
         // Zero margins with OriginAtMargins false put the graphics origin at the printable area,
         // which OnPrintPage then shifts to the paper edge.
         doc.DefaultPageSettings.Margins = new Margins(0, 0, 0, 0);
         doc.OriginAtMargins = false;
+        // Mono's print dialog and preview leave their controllers on the document, and its preview
+        // keeps any status-dialog controller it finds; without a fresh one a print after a preview
+        // draws into the closed preview, and a preview after a print goes to the printer.
+        doc.PrintController = new StandardPrintController();
     }
 
     private void OnPrintPage(object sender, PrintPageEventArgs e)
@@ -903,8 +912,6 @@ public sealed class ReportPreviewControl : UserControl
         float mmH = (float)(setup.EffectiveHeight / 25.4 * gDpi);
         float bw = Math.Max(1f, e.PageBounds.Width / 100f * gDpi);
         float bh = Math.Max(1f, e.PageBounds.Height / 100f * gDpi);
-        // Mono reports portrait page bounds for a landscape page, which it still prints landscape.
-        if (e.PageSettings.Landscape && bw < bh) (bw, bh) = (bh, bw);
         // Scale never exceeds 1, so the report only shrinks to fit the paper bounds. Example: a
         // 210 mm wide page at 600 dpi needs about 4961 px; if the bounds give 4800 px, zoom is
         // about 0.97.
