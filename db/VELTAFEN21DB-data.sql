@@ -116,9 +116,10 @@ INSERT INTO [dbo].[SuppAtt부여구간] ([정책Id], [근속시작년], [근속�
 
 -- 001: one entry in each code list that a slip screen loads into a combo or list when it opens
 -- (fmSlipMech 운송, fmSlipElectronicballastUsage 부서, fmSlipMechDC/fmSlipMeipDC 공제종류, fmSlipQcAs 불량유형/처리방법).
+-- The 공제종류 IDs are one character: the deduction screens store the first character of the "ID:name" item.
 INSERT INTO [dbo].[운송code] ([운송ID], [운송방법]) VALUES (1, N'택배');
 INSERT INTO [dbo].[부서ID] ([부서id], [부서명]) VALUES (N'01', N'생산부');
-INSERT INTO [dbo].[판매공제코드] ([종류ID], [공제종류]) VALUES (N'01', N'할인');
-INSERT INTO [dbo].[공제종류CODE] ([공제종류ID], [공제종류]) VALUES (N'01', N'할인');
+INSERT INTO [dbo].[판매공제코드] ([종류ID], [공제종류]) VALUES (N'1', N'할인');
+INSERT INTO [dbo].[공제종류CODE] ([공제종류ID], [공제종류]) VALUES (N'1', N'할인');
 INSERT INTO [dbo].[QCAS_불량유형] ([불량유형]) VALUES (N'기타');
 INSERT INTO [dbo].[QCAS_처리방법] ([AS처리방법유형]) VALUES (N'수리');

@@ -616,8 +616,10 @@ namespace C1.Win.C1FlexGrid
         public event RangeEventHandler AfterRowColChange;
         public event EventHandler EnterCell;
 
-        public int Row { get => row; set => Select(value, col < 0 ? Cols.Fixed : col, true); }
-        public int Col { get => col; set => Select(row, value, true); }
+        /// <summary>-1 clears the selection; a value past the last row or column throws, as the real grid does.</summary>
+        public int Row { get => row; set => Select(InRange(value, Rows.Count), col < 0 ? Cols.Fixed : col, true); }
+        public int Col { get => col; set => Select(row, InRange(value, Cols.Count), true); }
+        static int InRange(int i, int count) => i >= -1 && i < count ? i : throw new IndexOutOfRangeException();
         public int RowSel { get => rowSel; set { rowSel = value; Invalidate(); } }
         public int ColSel { get => colSel; set { colSel = value; Invalidate(); } }
 

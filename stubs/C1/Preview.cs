@@ -157,8 +157,20 @@ namespace C1.Win.C1Preview
             AddButton(t.Navigation.GoLast, ">|", () => PreviewPane.StartPage = int.MaxValue);
             AddButton(t.Page.Single, "1", () => PreviewPane.Columns = 1);
             AddButton(t.Page.Facing, "2", () => PreviewPane.Columns = 2);
-            AddButton(t.Zoom.ZoomIn, "+", () => PreviewPane.Zoom *= 1.25);
-            AddButton(t.Zoom.ZoomOut, "-", () => PreviewPane.Zoom /= 1.25);
+            AddButton(t.Zoom.ZoomIn, "+", () => PreviewPane.Zoom = ShownZoom() * 1.25);
+            AddButton(t.Zoom.ZoomOut, "-", () => PreviewPane.Zoom = ShownZoom() / 1.25);
+        }
+
+        /// <summary>Mono keeps Zoom at 0 while AutoZoom fits the pages (and its setter takes only values above 0), so the
+        /// fitted zoom is worked out as Mono lays the pages out: Columns across, Rows + 1 down, each page image as many
+        /// pixels as the paper is 1/100 inch.</summary>
+        private double ShownZoom()
+        {
+            var paper = PreviewPane.Document?.DefaultPageSettings.PaperSize;
+            var pane = PreviewPane.ClientSize;
+            if (PreviewPane.AutoZoom && paper != null)
+                return Math.Min((double)pane.Width / PreviewPane.Columns / paper.Width, (double)pane.Height / (PreviewPane.Rows + 1) / paper.Height);
+            return PreviewPane.Zoom > 0 ? PreviewPane.Zoom : 1;
         }
 
         private void AddButton(ToolStripButton button, string text, Action action)
@@ -194,7 +206,8 @@ namespace C1.Win.C1Preview
             if (doc == null) return;
             using (var dialog = new PrintDialog { Document = doc, AllowSomePages = true })
             {
-                if (dialog.ShowDialog(this) == DialogResult.OK) doc.Print();
+                // Mono's preview leaves its own print controller on the document, which would draw into the preview again.
+                if (dialog.ShowDialog(this) == DialogResult.OK) { doc.PrintController = new StandardPrintController(); doc.Print(); }
             }
         }
 

@@ -62,6 +62,22 @@ Public Class SlipTests
     End Sub
 
     <Fact>
+    Public Sub EnterAtTheEndOfTheLastSlipLineAddsALine()
+        UseStandIn()
+        Using fm = OpenSalesSlip(FarMonth())
+            fm.fGrid.Rows.Count = 1
+            fm.fGrid.Rows.Add()
+            fm.fGrid(1, "품목코드") = "g1"
+            fm.fGrid.Row = 1 : fm.fGrid.Col = fm.fGrid.Cols.Count - 1
+
+            Run(fm, "fGrid_KeyDown", fm.fGrid, New KeyEventArgs(Keys.Enter))
+            Assert.Equal(3, fm.fGrid.Rows.Count)
+            Assert.Equal(2, fm.fGrid.Row)
+            Assert.Equal(fm.fGrid.Cols("품명").Index, fm.fGrid.Col)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UpdatingASalesSlipReplacesItsLines()
         UseStandIn()
         Using fm = OpenSalesSlip(FarMonth())
@@ -140,6 +156,22 @@ Public Class SlipTests
         Using mech As New fmSlipMechDC(), meip As New fmSlipMeipDC()
             SaveTwoDeductions(mech, mech.dtSlipDate, mech.lblClientCode, mech.txt공제금액, "SELECT 공제액 FROM 판매공제 WHERE [공제 NO] = @p0")
             SaveTwoDeductions(meip, meip.dtSlipDate, meip.lblClientCode, meip.txt공제금액, "SELECT 공제액 FROM 구매공제 WHERE [공제 ID] = @p0")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeductionTypeChosenInTheListShowsInTheDayList()
+        UseStandIn()
+        Using fm As New fmSlipMechDC()
+            fm.Show()   ' its load lists the seed's deduction types
+            fm.dtSlipDate.Value = FarMonth()
+            fm.lblClientCode.Text = NewKey()
+            fm.txt공제금액.Value = 5000
+            Assert.Equal(0, RunQryInsert(Run(fm, "MakeSqlNew")))
+
+            Run(fm, "ReloadDailyLIst")
+            Assert.Equal("할인", fm.fGridDayList(1, "공제종류"))
+            Assert.Equal(fm.cbo공제종류.Items(0), fm.fGridDayList(1, "공제종류ID") & ":할인")
         End Using
     End Sub
 
