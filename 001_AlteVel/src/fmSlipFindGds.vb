@@ -17,7 +17,7 @@ Public Class fmSlipFindGds
         ReciveValueE = fGrid.Item(fGrid.Row, "특징")
         ReciveValueF = ""
 
-        If (ReciveValueB = "X") Then
+        If (UCase(ReciveValueB) = "X") Then
             modGlobalFunction.InitReciveValue()
             MessageBox.Show("단종상품 이거나 미등록 상품입니다." + vbNewLine + vbNewLine + "관리자에게 문의하세요.", "검색 알림", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If

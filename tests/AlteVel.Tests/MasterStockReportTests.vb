@@ -85,6 +85,30 @@ Public Class MasterStockReportTests
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM 품목코드 WHERE 품목코드 = @p0", code)))
     End Sub
 
+    ' The slip lines' item lookup refuses an item saved as 단종 in 품목 정보 설정 and takes one that is not.
+    <Fact>
+    Public Sub SlipItemLookupRefusesAnItemSavedAsDiscontinued()
+        Dim discontinued = NewKey(), current = NewKey()
+        Using fm As New fmInfoGds(), answers As New DialogAnswers()
+            fm.Show()
+            Application.DoEvents()
+            For Each code In {discontinued, current}
+                Run(fm, "btnNew_Click", Nothing, EventArgs.Empty)
+                fm.txt품목코드.Text = code
+                fm.txt품명.Text = "품명" & code
+                fm.chk단종여부.Checked = (code = discontinued)
+                Run(fm, "btnSave_Click", Nothing, EventArgs.Empty)
+            Next
+            answers.Captions.Clear()
+
+            mFindGdsTextBoxKeydonw(discontinued)
+            Assert.Equal("", ReciveValue1)
+            Assert.Contains("검색 알림", answers.Captions)
+            mFindGdsTextBoxKeydonw(current)
+            Assert.Equal(current, ReciveValue1)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub GroupAdderSavesANameAndReportsItAgainAsAlreadySaved()
         Dim name = NewKey()
