@@ -86,6 +86,26 @@ namespace LiteReport.Tests
         }
 
         [Fact]
+        public void DataTableWithAnUncommittedDeletedRowBindsTheRowsLeft()
+        {
+            var table = new System.Data.DataTable("Items");
+            table.Columns.Add("Name");
+            table.Columns.Add("Qty", typeof(int));
+            table.Rows.Add("Kept", 1);
+            table.Rows.Add("Removed", 2);
+            table.AcceptChanges();
+            table.Rows[1].Delete();
+
+            var data = BuildData(0);
+            data.SetTable("Items", table, null);
+            var canvas = new RecordingCanvas();
+            RenderResult result = new ReportEngine().Render(BuildDocument(), data, canvas);
+
+            Assert.True(result.Success, result.ErrorMessage);
+            Assert.Contains(canvas.Texts, t => t.Text == "Kept");
+        }
+
+        [Fact]
         public void DataContractListsBoundKeysAndTableColumns()
         {
             DataContract contract = new ReportEngine().GetDataContract(BuildDocument());

@@ -94,7 +94,7 @@ public sealed class ReportData
     }
 
     /// <summary>
-    /// <see cref="DataTable"/>의 <b>현재 DataRow</b>만 읽어 행 목록으로 만듭니다(삭제 행 등은 제외는 DataTable API에 맡김).
+    /// <see cref="DataTable"/>의 <b>현재 DataRow</b>만 읽어 행 목록으로 만듭니다(삭제 상태의 행은 제외).
     /// </summary>
     /// <param name="columnMap">열 이름을 바꿀 때. null·빈문자면 DataTable 열 이름 그대로.</param>
     public static IList<IDictionary<string, object?>> ToRowList(
@@ -110,6 +110,10 @@ public sealed class ReportData
         var list = new List<IDictionary<string, object?>>(table.Rows.Count);
         foreach (DataRow row in table.Rows)
         {
+            if (row.RowState == DataRowState.Deleted)
+            {
+                continue;
+            }
             // One dictionary per row; if columnMap maps two columns to the same key, the later
             // column overwrites the earlier.
             var dict = new Dictionary<string, object?>(table.Columns.Count);
