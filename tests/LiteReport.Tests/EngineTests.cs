@@ -105,6 +105,21 @@ namespace LiteReport.Tests
             Assert.Contains(canvas.Texts, t => t.Text == "Kept");
         }
 
+        [Theory]
+        [InlineData(ElementPageScope.Continuation, 10, 2, 2)]
+        [InlineData(ElementPageScope.FirstPageOnly, 60, 1, 1)]
+        public void PageScopedTableRendersWithoutFailing(ElementPageScope scope, int rows, int firstRowPage, int pages)
+        {
+            Document doc = BuildDocument();
+            doc.Templates[0].RowFlows[0].PageScope = scope;
+            var canvas = new RecordingCanvas();
+            RenderResult result = new ReportEngine().Render(doc, BuildData(rows), canvas);
+
+            Assert.True(result.Success, result.ErrorMessage);
+            Assert.Contains(canvas.Texts, t => t.Page == firstRowPage && t.Text == "Item1");
+            Assert.Equal(pages, canvas.PageCount);
+        }
+
         [Fact]
         public void DataContractListsBoundKeysAndTableColumns()
         {

@@ -194,7 +194,7 @@ namespace LiteReport.Engine.Rendering
                             }
 
                             // 이 페이지에서 한 행도 그리지 못했는데 더 그릴 행이 남아 있으면 진행 불가
-                            if (drawnRows == 0 && HasRemainingRows(document, data, cursors))
+                            if (drawnRows == 0 && pageNumber > 1 && HasRemainingRows(document, data, cursors))
                             {
                                 return RenderResult.Fail(
                                     "ROWFLOW_NO_PROGRESS",
@@ -595,7 +595,9 @@ namespace LiteReport.Engine.Rendering
             {
                 foreach (RowFlowRegion flow in template.RowFlows)
                 {
-                    if (string.IsNullOrEmpty(flow.TableKey) || !cursors.TryGetValue(flow.TableKey, out int cursor))
+                    if (string.IsNullOrEmpty(flow.TableKey)
+                        || flow.PageScope == ElementPageScope.FirstPageOnly
+                        || !cursors.TryGetValue(flow.TableKey, out int cursor))
                     {
                         continue;
                     }
