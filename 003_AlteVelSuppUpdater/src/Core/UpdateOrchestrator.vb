@@ -22,7 +22,7 @@ Public NotInheritable Class UpdateOrchestrator
 
         Dim psi As New ProcessStartInfo() With {
             .FileName = supportExePath,
-            .Arguments = "/runmain",
+            .Arguments = UpdatePaths.SupportRunArgument,
             .WorkingDirectory = Path.GetDirectoryName(supportExePath),
             .UseShellExecute = False
         }
@@ -33,12 +33,12 @@ Public NotInheritable Class UpdateOrchestrator
     End Function
 
     Private Shared Function ResolveExtractRoot(extractDir As String) As String
-        If File.Exists(Path.Combine(extractDir, "AlteVel.DesktopSupport.exe")) Then
+        If File.Exists(Path.Combine(extractDir, UpdatePaths.SupportExeName)) Then
             Return extractDir
         End If
 
         Dim subdirs = Directory.GetDirectories(extractDir)
-        If subdirs.Length = 1 AndAlso File.Exists(Path.Combine(subdirs(0), "AlteVel.DesktopSupport.exe")) Then
+        If subdirs.Length = 1 AndAlso File.Exists(Path.Combine(subdirs(0), UpdatePaths.SupportExeName)) Then
             Return subdirs(0)
         End If
 
