@@ -3,7 +3,7 @@ Imports AlteVel.SuppUpdater.Core
 
 Module Program
 
-    '/ <summary>업데이터 단일 실행 보장용 mutex 이름.</summary>
+    ''' <summary>업데이터 단일 실행 보장용 mutex 이름.</summary>
     Private Const SingleInstanceMutexName As String = "Local\AlteVel.SuppUpdater.SingleInstance"
 
     <STAThread>

@@ -22,7 +22,7 @@ Public NotInheritable Class ProcessGate
         Return Process.GetProcessesByName(SupportProcessName)
     End Function
 
-    '/ <summary>실행 중이면 사용자에게 종료 확인 후 닫고, 아니면 true. false면 사용자가 "나중에".</summary>
+    ''' <summary>실행 중이면 사용자에게 종료 확인 후 닫고, 아니면 true. false면 사용자가 "나중에".</summary>
     Public Shared Function EnsureSupportClosed(owner As IWin32Window, waitSeconds As Integer) As Boolean
         If Not IsSupportRunning() Then Return True
         Dim r = MessageBox.Show(owner,
@@ -33,7 +33,7 @@ Public NotInheritable Class ProcessGate
         Return TryCloseSupport(waitSeconds)
     End Function
 
-    '/ <summary>업무지원 종료 요청. 지정 시간 안에 닫히지 않으면 강제 종료(Kill).</summary>
+    ''' <summary>업무지원 종료 요청. 지정 시간 안에 닫히지 않으면 강제 종료(Kill).</summary>
     Public Shared Function TryCloseSupport(waitSeconds As Integer) As Boolean
         If waitSeconds <= 0 Then waitSeconds = 15
         For Each p In GetSupportProcesses()

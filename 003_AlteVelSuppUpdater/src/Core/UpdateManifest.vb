@@ -37,7 +37,7 @@ Public NotInheritable Class UpdateManifest
         Return text
     End Function
 
-    '/ <summary>설치 성공 후 version.txt 갱신.</summary>
+    ''' <summary>설치 성공 후 version.txt 갱신.</summary>
     Public Shared Sub WriteLocalVersion(versionFilePath As String, version As String)
         Dim dir = Path.GetDirectoryName(versionFilePath)
         If Not String.IsNullOrEmpty(dir) AndAlso Not Directory.Exists(dir) Then Directory.CreateDirectory(dir)
@@ -45,7 +45,7 @@ Public NotInheritable Class UpdateManifest
         File.WriteAllText(versionFilePath, (If(version, "")).Trim() & Environment.NewLine, Encoding.UTF8)
     End Sub
 
-    '/ <summary>-1: local&lt;remote, 0: 동일, 1: local&gt;remote.</summary>
+    ''' <summary>-1: local&lt;remote, 0: 동일, 1: local&gt;remote.</summary>
     Public Shared Function CompareVersions(localVersion As String, remoteVersion As String) As Integer
         Dim a = (If(localVersion, "")).Trim()
         Dim b = (If(remoteVersion, "")).Trim()

@@ -13,7 +13,7 @@ Public NotInheritable Class UpdatePaths
     Private Sub New()
     End Sub
 
-    '/ <summary>업데이터 자체가 놓인 폴더.</summary>
+    ''' <summary>업데이터 자체가 놓인 폴더.</summary>
     Public Shared Function UpdaterDirectory() As String
         ' BaseDirectory usually ends with a separator, so trimming gives a bare folder path for
         ' Path.Combine and comparison.
@@ -21,7 +21,7 @@ Public NotInheritable Class UpdatePaths
             Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar)
     End Function
 
-    '/ <summary>업무지원 exe 경로 추정: 같은 폴더 우선, [Root]\DesktopSupport\... 폴백.</summary>
+    ''' <summary>업무지원 exe 경로 추정: 같은 폴더 우선, [Root]\DesktopSupport\... 폴백.</summary>
     Public Shared Function ResolveSupportExePath() As String
         Dim root = UpdaterDirectory()
         Dim candidates As String() = {
@@ -36,26 +36,26 @@ Public NotInheritable Class UpdatePaths
         Return Path.Combine(root, SupportExeName)
     End Function
 
-    '/ <summary>version.txt 경로 — exe가 있는 폴더 기준.</summary>
+    ''' <summary>version.txt 경로 — exe가 있는 폴더 기준.</summary>
     Public Shared Function VersionFilePath() As String
         Dim dir = Path.GetDirectoryName(ResolveSupportExePath())
         If String.IsNullOrEmpty(dir) Then dir = UpdaterDirectory()
         Return Path.Combine(dir, VersionFileName)
     End Function
 
-    '/ <summary>신규 패키지 staging 다운로드 폴더(업데이터 옆).</summary>
+    ''' <summary>신규 패키지 staging 다운로드 폴더(업데이터 옆).</summary>
     Public Shared Function StagingDirectory() As String
         Return Path.Combine(UpdaterDirectory(), StagingFolderName)
     End Function
 
-    '/ <summary>manifest URL — app.config ManifestUrl.</summary>
+    ''' <summary>manifest URL — app.config ManifestUrl.</summary>
     Public Shared Function ManifestUrl() As String
         Dim u = ConfigurationManager.AppSettings("ManifestUrl")
         ' A missing key yields an empty string, never Nothing.
         Return If(u, "").Trim()
     End Function
 
-    '/ <summary>업무지원 종료 대기 초(app.config).</summary>
+    ''' <summary>업무지원 종료 대기 초(app.config).</summary>
     Public Shared Function ProcessExitWaitSeconds() As Integer
         Dim raw = ConfigurationManager.AppSettings("ProcessExitWaitSeconds")
         Dim v As Integer
