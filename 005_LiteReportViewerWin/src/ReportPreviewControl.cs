@@ -852,7 +852,7 @@ public sealed class ReportPreviewControl : UserControl
         PaperSize? paper = null;
         // A page within half a millimetre of 210×297 prefers the printer's own A4 entry; if the
         // printer's sizes cannot be read, the custom size is used instead.
-        if (Math.Abs(setup.Width - 210.0) < 0.5 && Math.Abs(setup.Height - 297.0) < 0.5)
+        if (Math.Abs(setup.Width - PaperSizes.A4WidthMm) < 0.5 && Math.Abs(setup.Height - PaperSizes.A4HeightMm) < 0.5)
         {
             try
             {

@@ -19,8 +19,8 @@ public sealed class PageSetup
     {
         return new PageSetup
         {
-            Width = 210.0,
-            Height = 297.0,
+            Width = PaperSizes.A4WidthMm,
+            Height = PaperSizes.A4HeightMm,
             Orientation = orientation,
         };
     }
@@ -29,10 +29,10 @@ public sealed class PageSetup
     /// Stored in portrait terms; orientation is applied only through the Effective properties.
     /// </summary>
     [Description("용지 가로 길이(mm). 세로 방향일 때의 짧은 변입니다.")]
-    public double Width { get; set; } = 210.0;
+    public double Width { get; set; } = PaperSizes.A4WidthMm;
 
     [Description("용지 세로 길이(mm). 세로 방향일 때의 긴 변입니다.")]
-    public double Height { get; set; } = 297.0;
+    public double Height { get; set; } = PaperSizes.A4HeightMm;
 
     [Description("용지 방향입니다. Portrait=세로, Landscape=가로.")]
     public PageOrientation Orientation { get; set; }
