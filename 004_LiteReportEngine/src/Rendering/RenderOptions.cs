@@ -36,7 +36,7 @@ namespace LiteReport.Engine.Rendering
 
             // Only size, orientation and margins are copied; any other PageSetup settings take
             // their default values.
-            PageSetup resolved = new PageSetup
+            return new PageSetup
             {
                 Width = source.Width,
                 Height = source.Height,
@@ -46,8 +46,6 @@ namespace LiteReport.Engine.Rendering
                 MarginTop = options.MarginTop ?? source.MarginTop,
                 MarginBottom = options.MarginBottom ?? source.MarginBottom
             };
-
-            return resolved;
         }
     }
 }

@@ -141,7 +141,7 @@ namespace LiteReport.Engine.Rendering
                 }
 
                 Dictionary<string, int> cursors = CreateRowCursors(document);
-                // The estimate is computed once, before any drawing. {PAGE_COUNT} therefore uses
+                // The estimate is computed once, before any drawing. {PageCount} therefore uses
                 // this simulated value, and text drawing raises it to the current page number if
                 // the real run goes further.
                 int totalPages = EstimatePageCount(document, data);
@@ -338,10 +338,10 @@ namespace LiteReport.Engine.Rendering
 
         /// <summary>
         /// 레이아웃/페이지네이션 없이 RowFlow 소비량까지 시뮬레이션해 필요한 총 페이지 수를 추정한다.
-        /// {PAGE_NUMBER} / {PAGE_COUNT} 토큰 해석에 사용.
+        /// {Page} / {PageCount} 토큰 해석에 사용.
         /// </summary>
         /// <remarks>
-        /// StampRowFlow와 동일하게 첫 페이지(RowCount/MaxRowCount>0)는
+        /// StampRowFlow와 동일하게 첫 페이지(FirstPageRowCount/MaxRowCount>0)는
         /// '남은 행 수'와 무관하게 고정 슬롯을 소비한다. 모든 페이지가 행으로 채워진다는
         /// 가정 하에, 첫 페이지에 X슬롯, 연속 페이지에 Y슬롯을 소비하며 남은 행이 없을 때까지 시뮬레이션.
         /// </remarks>
@@ -505,7 +505,7 @@ namespace LiteReport.Engine.Rendering
 
         private static int ResolveSlotCountForStamp(RowFlowRegion region, int pageNumber, double heightBoost)
         {
-            // An explicit slot count from RowCount or MaxRowCount overrides the geometry and
+            // An explicit slot count from FirstPageRowCount or MaxRowCount overrides the geometry and
             // ignores the height boost.
             if (region.FirstPageRowCount > 0 || region.MaxRowCount > 0)
             {

@@ -20,23 +20,23 @@ namespace LiteReport.Engine.Rendering
             if (rows == null || count <= 0) return;
             // Clips the range to the row count: start 8, count 5 over 10 rows visits rows 8 and 9
             // only.
-            int start2 = Math.Min(rows.Count, start + count);
-            for (int i = start; i < start2; i++)
+            int end = Math.Min(rows.Count, start + count);
+            for (int i = start; i < end; i++)
             {
-                foreach (var key in rows[i])
+                foreach (var entry in rows[i])
                 {
                     // Values that don't convert to a number are skipped, so text cells add neither
                     // to the sum nor to the count.
-                    if (!TryToDouble(key.Value, out double num)) continue;
+                    if (!TryToDouble(entry.Value, out double num)) continue;
                     // A key first seen here gets a sum and a count together, so every key in sums
                     // also has an entry in counts.
-                    if (!sums.ContainsKey(key.Key))
+                    if (!sums.ContainsKey(entry.Key))
                     {
-                        sums[key.Key] = 0;
-                        counts[key.Key] = 0;
+                        sums[entry.Key] = 0;
+                        counts[entry.Key] = 0;
                     }
-                    sums[key.Key] += num;
-                    counts[key.Key]++;
+                    sums[entry.Key] += num;
+                    counts[entry.Key]++;
                 }
             }
         }
@@ -128,11 +128,11 @@ namespace LiteReport.Engine.Rendering
                 return string.Empty;
             }
 
-            string key2 = col.BindingKey;
-            if (string.IsNullOrEmpty(key2)) return string.Empty;
+            string bindingKey = col.BindingKey;
+            if (string.IsNullOrEmpty(bindingKey)) return string.Empty;
 
-            counts.TryGetValue(key2, out int n);
-            sums.TryGetValue(key2, out var total);
+            counts.TryGetValue(bindingKey, out int n);
+            sums.TryGetValue(bindingKey, out var total);
             switch (col.Aggregate)
             {
                 case ColumnAggregateKind.Count:
@@ -145,7 +145,7 @@ namespace LiteReport.Engine.Rendering
                 default:
                     // Sum is blank only when the column had no numeric value at all; a real total
                     // of 0 still prints.
-                    if (n <= 0 && !sums.ContainsKey(key2)) return string.Empty;
+                    if (n <= 0 && !sums.ContainsKey(bindingKey)) return string.Empty;
                     return FormatNumber(total, col.Format);
             }
         }
