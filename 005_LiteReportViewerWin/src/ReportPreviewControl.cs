@@ -722,11 +722,11 @@ public sealed class ReportPreviewControl : UserControl
 
     private void UpdateNavEnabled()
     {
-        bool multiPage = !_continuous;
-        _btnFirst.Enabled = multiPage;
-        _btnPrev.Enabled = multiPage;
-        _btnNext.Enabled = multiPage;
-        _btnLast.Enabled = multiPage;
+        bool singlePageView = !_continuous;
+        _btnFirst.Enabled = singlePageView;
+        _btnPrev.Enabled = singlePageView;
+        _btnNext.Enabled = singlePageView;
+        _btnLast.Enabled = singlePageView;
 
         int total = Math.Max(1, _lastPageCount > 0 ? _lastPageCount : EstimatePageCountSafe());
         // The single-page position is capped to the known total, so a stale index never shows as
@@ -908,14 +908,14 @@ public sealed class ReportPreviewControl : UserControl
             -e.PageSettings.HardMarginX / 100f * gDpi,
             -e.PageSettings.HardMarginY / 100f * gDpi);
 
-        float mmW = (float)(setup.EffectiveWidth / 25.4 * gDpi);
-        float mmH = (float)(setup.EffectiveHeight / 25.4 * gDpi);
+        float pageWidthPx = (float)(setup.EffectiveWidth / 25.4 * gDpi);
+        float pageHeightPx = (float)(setup.EffectiveHeight / 25.4 * gDpi);
         float bw = Math.Max(1f, e.PageBounds.Width / 100f * gDpi);
         float bh = Math.Max(1f, e.PageBounds.Height / 100f * gDpi);
         // Scale never exceeds 1, so the report only shrinks to fit the paper bounds. Example: a
         // 210 mm wide page at 600 dpi needs about 4961 px; if the bounds give 4800 px, zoom is
         // about 0.97.
-        float zoom = Math.Min(1f, Math.Min(bw / mmW, bh / mmH));
+        float zoom = Math.Min(1f, Math.Min(bw / pageWidthPx, bh / pageHeightPx));
         // Guards against a zero-width page setup, where the division yields NaN or infinity.
         if (float.IsNaN(zoom) || zoom <= 0)
             zoom = 1f;
