@@ -72,17 +72,17 @@ Public Class AttendancePrintTests
         Dim emp = AttendanceTests.NewEmployee("서인쇄", #2020-01-02#)
         Dim mon = AttendanceTests.Monday(8)
         Dim id = AttendanceTests.Submitted(emp, "ANNUAL", "연차", 0.5D, mon.AddHours(14), mon.AddHours(18))
-        Assert.True(AttendanceRequestQueries.Confirm(AttendanceTests.C, 1, id).Success)
+        Assert.True(AttendanceRequestQueries.Confirm(AttendanceTests.CompanyId, 1, id).Success)
 
-        Dim slip = Render("근태계.lrd", AttendanceSlipLiteReport.ToReportData(AttendanceSlipModel.FromRequestRow(AttendanceRequestQueries.LoadById(AttendanceTests.C, id))))
+        Dim slip = Render("근태계.lrd", AttendanceSlipLiteReport.ToReportData(AttendanceSlipModel.FromRequestRow(AttendanceRequestQueries.LoadById(AttendanceTests.CompanyId, id))))
         Assert.Contains("서인쇄", Texts(slip))
         Assert.Contains("조직 서인쇄", Texts(slip))
         Assert.Contains($"{mon.Year} 년 8 월 {mon.Day} 일 14 시 00 분", Texts(slip))
         Assert.Contains("개인 사유", Texts(slip))
         Assert.Equal("반차", slip.MarkedLabel())
 
-        Assert.True(AttendanceRequestQueries.RequestCancel(AttendanceTests.C, 1, id, mon, "출장", "일정 겹침").Success)
-        Dim cancel = Render("근태계취소.lrd", AttendanceCancelSlipLiteReport.ToReportData(AttendanceRequestQueries.LoadById(AttendanceTests.C, id)))
+        Assert.True(AttendanceRequestQueries.RequestCancel(AttendanceTests.CompanyId, 1, id, mon, "출장", "일정 겹침").Success)
+        Dim cancel = Render("근태계취소.lrd", AttendanceCancelSlipLiteReport.ToReportData(AttendanceRequestQueries.LoadById(AttendanceTests.CompanyId, id)))
         Assert.Contains("서인쇄", Texts(cancel))
         Assert.Contains($"{mon.Year} 년 8 월 {mon.Day} 일 18 시 00 분", Texts(cancel))
         Assert.Contains(Texts(cancel), Function(t) t.StartsWith("출장") AndAlso t.Contains("비고: 일정 겹침"))
@@ -93,35 +93,35 @@ Public Class AttendancePrintTests
     Public Sub AnnualStatusListsTheGrantRow()
         TestDb.UseStandIn()
         Dim emp = AttendanceTests.NewEmployee("오현황", #2016-04-01#)
-        Assert.True(AttendanceUsageQueries.SaveYearGrant(AttendanceTests.C, emp, AttendanceTests.Y, 19D, 1D, 2.5D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(AttendanceTests.C, emp, New Date(AttendanceTests.Y, 2, 1), "ANNUAL", "연차", 3D, "").Success)
-        Dim g = AttendanceUsageQueries.LoadGrantListForYear(AttendanceTests.C, AttendanceTests.Y).Rows.Cast(Of DataRow)().Single(Function(r) CLng(r("Id")) = emp)
+        Assert.True(AttendanceUsageQueries.SaveYearGrant(AttendanceTests.CompanyId, emp, AttendanceTests.NextYear, 19D, 1D, 2.5D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(AttendanceTests.CompanyId, emp, New Date(AttendanceTests.NextYear, 2, 1), "ANNUAL", "연차", 3D, "").Success)
+        Dim g = AttendanceUsageQueries.LoadGrantListForYear(AttendanceTests.CompanyId, AttendanceTests.NextYear).Rows.Cast(Of DataRow)().Single(Function(r) CLng(r("Id")) = emp)
         ' The rows as the usage view hands them over from its grid.
         Dim rows As New DataTable()
         For Each c In {"조직", "이름", "직책", "입사일"} : rows.Columns.Add(c) : Next
         For Each c In {"당해부여일", "추가부여일", "전년잔여일", "소모일", "잔여일"} : rows.Columns.Add(c, GetType(Decimal)) : Next
         rows.Rows.Add(g("조직"), g("이름"), g("직책"), CDate(g("입사일")).ToString("yyyy-MM-dd"), g("부여일수"), g("추가부여일수"), g("이월일수"), g("소모근태일"), g("잔여근태일"))
 
-        Dim c1 = Texts(Render("연차현황.lrd", AnnualLeaveStatusLiteReport.ToReportData(AttendanceTests.Y, rows)))
-        Assert.Contains(AttendanceTests.Y.ToString(), c1)
-        Assert.Contains("오현황", c1)
-        Assert.Contains("2016-04-01", c1)
-        Assert.Contains("19", c1)
-        Assert.Contains("2.5", c1)
-        Assert.Contains("19.5", c1)
+        Dim statusTexts = Texts(Render("연차현황.lrd", AnnualLeaveStatusLiteReport.ToReportData(AttendanceTests.NextYear, rows)))
+        Assert.Contains(AttendanceTests.NextYear.ToString(), statusTexts)
+        Assert.Contains("오현황", statusTexts)
+        Assert.Contains("2016-04-01", statusTexts)
+        Assert.Contains("19", statusTexts)
+        Assert.Contains("2.5", statusTexts)
+        Assert.Contains("19.5", statusTexts)
     End Sub
 
     <Fact>
     Public Sub MonthAndYearStatusShowDayMonthAndTotals()
         TestDb.UseStandIn()
         Dim emp = AttendanceTests.NewEmployee("남월간", #2019-10-01#)
-        Assert.True(AttendanceUsageQueries.SaveYearGrant(AttendanceTests.C, emp, AttendanceTests.Y, 17D, 0D, 0D, "").Success)
-        Dim mon = AttendanceTests.Monday(7), y = AttendanceTests.Y
-        Assert.True(AttendanceUsageQueries.InsertUsage(AttendanceTests.C, emp, mon, "ANNUAL", "연차", 0.75D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(AttendanceTests.C, emp, mon.AddDays(1), "ANNUAL", "연차", 1D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(AttendanceTests.C, emp, New Date(y, 11, 10), "ANNUAL", "연차", 2D, "").Success)
+        Assert.True(AttendanceUsageQueries.SaveYearGrant(AttendanceTests.CompanyId, emp, AttendanceTests.NextYear, 17D, 0D, 0D, "").Success)
+        Dim mon = AttendanceTests.Monday(7), y = AttendanceTests.NextYear
+        Assert.True(AttendanceUsageQueries.InsertUsage(AttendanceTests.CompanyId, emp, mon, "ANNUAL", "연차", 0.75D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(AttendanceTests.CompanyId, emp, mon.AddDays(1), "ANNUAL", "연차", 1D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(AttendanceTests.CompanyId, emp, New Date(y, 11, 10), "ANNUAL", "연차", 2D, "").Success)
 
-        Dim month = Only(AttendanceUsageQueries.LoadStatusSheet(AttendanceTests.C, y, 7), emp)
+        Dim month = Only(AttendanceUsageQueries.LoadStatusSheet(AttendanceTests.CompanyId, y, 7), emp)
         Dim m = Render("월간연차현황.lrd", MonthlyLeaveStatusLiteReport.ToReportData(y, 7, month),
                        Sub(doc) Assert.True(MonthlyLeaveStatusLiteReport.ApplyCalendarHeaders(doc, y, 7)))
         Dim mt = Texts(m)
@@ -135,7 +135,7 @@ Public Class AttendancePrintTests
         Dim head = m.Texts.Single(Function(t) t.Text = mon.Day & vbLf & "월")
         Assert.Equal(head.X, m.Texts.Single(Function(t) t.Text = "0.75").X)
 
-        Dim yt = Texts(Render("연간연차현황.lrd", YearlyLeaveStatusLiteReport.ToReportData(y, Only(AttendanceUsageQueries.LoadStatusYearSheet(AttendanceTests.C, y), emp))))
+        Dim yt = Texts(Render("연간연차현황.lrd", YearlyLeaveStatusLiteReport.ToReportData(y, Only(AttendanceUsageQueries.LoadStatusYearSheet(AttendanceTests.CompanyId, y), emp))))
         Assert.Contains(y.ToString(), yt)
         Assert.Contains("남월간", yt)
         Assert.Contains("1.75", yt)

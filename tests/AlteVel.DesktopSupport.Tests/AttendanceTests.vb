@@ -9,18 +9,18 @@ Public Class AttendanceTests
     Private Shared ReadOnly Company As New Lazy(Of Long)(Function() NewPolicyCompany(
         {("ANNUAL", "연차", 0.125D), ("OTHER", "기타", 0.02D), ("FAMILY", "경조", 1D)}, {(1, "2", 15D), (11, "12", 20D)}))
 
-    Friend Shared ReadOnly Property C As Long
+    Friend Shared ReadOnly Property CompanyId As Long
         Get
             Return Company.Value
         End Get
     End Property
 
     ''' <summary>Next year: cancels need a start of today or later, and service years count to its 31 Dec.</summary>
-    Friend Shared ReadOnly Y As Integer = Date.Today.Year + 1
+    Friend Shared ReadOnly NextYear As Integer = Date.Today.Year + 1
 
-    ''' <summary>The first Monday of the month in year Y.</summary>
+    ''' <summary>The first Monday of the month in year NextYear.</summary>
     Friend Shared Function Monday(month As Integer) As Date
-        Dim d As New Date(Y, month, 1)
+        Dim d As New Date(NextYear, month, 1)
         Return d.AddDays((8 - d.DayOfWeek) Mod 7)
     End Function
 
@@ -44,10 +44,10 @@ Public Class AttendanceTests
     Friend Shared Function NewEmployee(name As String, hireDate As Date) As Long
         TestDb.UseStandIn()
         Dim orgId = TestDb.Scalar("INSERT INTO dbo.[Supp조직] (회사Id, 조직코드, 조직명) VALUES (@p0, @p1, @p2); " &
-                                  "SELECT CAST(SCOPE_IDENTITY() AS BIGINT);", C, TestDb.NewLoginId(), "조직 " & name)
+                                  "SELECT CAST(SCOPE_IDENTITY() AS BIGINT);", CompanyId, TestDb.NewLoginId(), "조직 " & name)
         Return TestDb.Scalar("INSERT INTO dbo.[Supp직원] (회사Id, 조직Id, 이름, 표시직책, 재직상태, 입사일, 사용여부) " &
                              "VALUES (@p0, @p1, @p2, N'사원', N'Active', @p3, 1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT);",
-                             C, orgId, name, hireDate)
+                             CompanyId, orgId, name, hireDate)
     End Function
 
     Friend Shared Sub SignInAdmin()
@@ -58,15 +58,15 @@ Public Class AttendanceTests
     ''' <summary>Saves and submits a request of the employee; returns its id.</summary>
     Friend Shared Function Submitted(emp As Long, code As String, name As String, days As Decimal, s As Date, t As Date) As Long
         Dim id As Long
-        Dim r = AttendanceRequestQueries.SaveDraft(C, emp, 0, code, name, days, s, t, "", "개인 사유", id)
+        Dim r = AttendanceRequestQueries.SaveDraft(CompanyId, emp, 0, code, name, days, s, t, "", "개인 사유", id)
         Assert.True(r.Success, r.ErrorMessage)
-        r = AttendanceRequestQueries.Submit(C, emp, id, Date.Today)
+        r = AttendanceRequestQueries.Submit(CompanyId, emp, id, Date.Today)
         Assert.True(r.Success, r.ErrorMessage)
         Return id
     End Function
 
     Private Shared Function Ledger(emp As Long, year As Integer) As List(Of String)
-        Return AttendanceUsageQueries.LoadUsages(C, emp, year).Rows.Cast(Of DataRow)().
+        Return AttendanceUsageQueries.LoadUsages(CompanyId, emp, year).Rows.Cast(Of DataRow)().
             Select(Function(u) $"{CDate(u("사용일")):MM-dd} {CDec(u("일수")):0.000} {If(CBool(u("취소여부")), "x", "o")}").ToList()
     End Function
 
@@ -77,19 +77,19 @@ Public Class AttendanceTests
         ' Friday 14:00 to Monday 18:00: half a day, the weekend skipped, a whole day.
         Dim fri = Monday(3).AddDays(4), mon = fri.AddDays(3)
         Dim id = Submitted(emp, "ANNUAL", "연차", 1.5D, fri.AddHours(14), mon.AddHours(18))
-        Assert.Equal("Submitted", CStr(AttendanceRequestQueries.LoadById(C, id)("상태")))
+        Assert.Equal("Submitted", CStr(AttendanceRequestQueries.LoadById(CompanyId, id)("상태")))
 
-        Dim r = AttendanceRequestQueries.Confirm(C, 1, id)
+        Dim r = AttendanceRequestQueries.Confirm(CompanyId, 1, id)
         Assert.True(r.Success, r.ErrorMessage)
-        Assert.Equal({$"{fri:MM-dd} 0.500 o", $"{mon:MM-dd} 1.000 o"}, Ledger(emp, Y))
-        Assert.Equal("Confirmed", CStr(AttendanceRequestQueries.LoadById(C, id)("상태")))
-        Assert.Equal(-1.5D, AttendanceUsageQueries.GetRemainDays(C, emp, Y))
+        Assert.Equal({$"{fri:MM-dd} 0.500 o", $"{mon:MM-dd} 1.000 o"}, Ledger(emp, NextYear))
+        Assert.Equal("Confirmed", CStr(AttendanceRequestQueries.LoadById(CompanyId, id)("상태")))
+        Assert.Equal(-1.5D, AttendanceUsageQueries.GetRemainDays(CompanyId, emp, NextYear))
 
-        Assert.Equal("취소사유를 입력하세요.", AttendanceRequestQueries.RequestCancel(C, 1, id, mon, " ", "").ErrorMessage)
-        Assert.True(AttendanceRequestQueries.RequestCancel(C, 1, id, mon, "일정 변경", "").Success)
-        Assert.True(AttendanceRequestQueries.ConfirmCancel(C, 1, id).Success)
-        Assert.Equal({$"{fri:MM-dd} 0.500 o", $"{mon:MM-dd} 1.000 x"}, Ledger(emp, Y))
-        Assert.Equal("PartialCancelled", CStr(AttendanceRequestQueries.LoadById(C, id)("상태")))
+        Assert.Equal("취소사유를 입력하세요.", AttendanceRequestQueries.RequestCancel(CompanyId, 1, id, mon, " ", "").ErrorMessage)
+        Assert.True(AttendanceRequestQueries.RequestCancel(CompanyId, 1, id, mon, "일정 변경", "").Success)
+        Assert.True(AttendanceRequestQueries.ConfirmCancel(CompanyId, 1, id).Success)
+        Assert.Equal({$"{fri:MM-dd} 0.500 o", $"{mon:MM-dd} 1.000 x"}, Ledger(emp, NextYear))
+        Assert.Equal("PartialCancelled", CStr(AttendanceRequestQueries.LoadById(CompanyId, id)("상태")))
     End Sub
 
     <Fact>
@@ -99,16 +99,16 @@ Public Class AttendanceTests
         Dim mon = Monday(4)
         Dim id = Submitted(emp, "ANNUAL", "연차", 1D, mon.AddHours(9), mon.AddHours(18))
         Dim other As Long
-        Dim overlap = AttendanceRequestQueries.SaveDraft(C, emp, 0, "ANNUAL", "연차", 0.5D, mon.AddHours(14), mon.AddHours(18), "", "", other)
+        Dim overlap = AttendanceRequestQueries.SaveDraft(CompanyId, emp, 0, "ANNUAL", "연차", 0.5D, mon.AddHours(14), mon.AddHours(18), "", "", other)
         Assert.StartsWith("해당 기간과 시간에 이미 작성되거나 사용된 근태계가 있습니다.", overlap.ErrorMessage)
         Assert.Equal("종료가 시작보다 빠를 수 없습니다.",
-                     AttendanceRequestQueries.SaveDraft(C, emp, 0, "ANNUAL", "연차", 1D, mon.AddDays(1).AddHours(18), mon.AddDays(1).AddHours(9), "", "", other).ErrorMessage)
+                     AttendanceRequestQueries.SaveDraft(CompanyId, emp, 0, "ANNUAL", "연차", 1D, mon.AddDays(1).AddHours(18), mon.AddDays(1).AddHours(9), "", "", other).ErrorMessage)
 
-        Assert.True(AttendanceRequestQueries.Reject(C, 1, id, "날짜 확인").Success)
-        Dim row = AttendanceRequestQueries.LoadById(C, id)
+        Assert.True(AttendanceRequestQueries.Reject(CompanyId, 1, id, "날짜 확인").Success)
+        Dim row = AttendanceRequestQueries.LoadById(CompanyId, id)
         Assert.Equal({"Rejected", "날짜 확인"}, {CStr(row("상태")), CStr(row("비고"))})
-        Assert.Empty(Ledger(emp, Y))
-        Assert.Equal("제출된 근태계만 결재완료할 수 있습니다.", AttendanceRequestQueries.Confirm(C, 1, id).ErrorMessage)
+        Assert.Empty(Ledger(emp, NextYear))
+        Assert.Equal("제출된 근태계만 결재완료할 수 있습니다.", AttendanceRequestQueries.Confirm(CompanyId, 1, id).ErrorMessage)
     End Sub
 
     <Fact>
@@ -117,89 +117,89 @@ Public Class AttendanceTests
         Dim emp = NewEmployee("박정정", #2019-05-20#)
         Dim mon = Monday(5)
         Dim id = Submitted(emp, "ANNUAL", "연차", 2D, mon.AddHours(9), mon.AddDays(1).AddHours(18))
-        Assert.True(AttendanceRequestQueries.Confirm(C, 1, id).Success)
+        Assert.True(AttendanceRequestQueries.Confirm(CompanyId, 1, id).Success)
 
-        Dim r = AttendanceRequestQueries.CorrectConfirmedRequest(C, 1, id, "ANNUAL", "연차", 0.125D,
+        Dim r = AttendanceRequestQueries.CorrectConfirmedRequest(CompanyId, 1, id, "ANNUAL", "연차", 0.125D,
                                                                  mon.AddDays(2).AddHours(9), mon.AddDays(2).AddHours(11), "병원", "날짜 착오", "")
         Assert.True(r.Success, r.ErrorMessage)
-        Assert.Equal({$"{mon:MM-dd} 1.000 x", $"{mon.AddDays(1):MM-dd} 1.000 x", $"{mon.AddDays(2):MM-dd} 0.250 o"}, Ledger(emp, Y))
-        Dim row = AttendanceRequestQueries.LoadById(C, id)
+        Assert.Equal({$"{mon:MM-dd} 1.000 x", $"{mon.AddDays(1):MM-dd} 1.000 x", $"{mon.AddDays(2):MM-dd} 0.250 o"}, Ledger(emp, NextYear))
+        Dim row = AttendanceRequestQueries.LoadById(CompanyId, id)
         Assert.Equal(0.25D, CDec(row("일수")))
-        Dim log = AttendanceRequestQueries.LoadDateCorrectionsAll(C).Rows.Cast(Of DataRow)().Single(Function(h) CLng(h("신청Id")) = id)
+        Dim log = AttendanceRequestQueries.LoadDateCorrectionsAll(CompanyId).Rows.Cast(Of DataRow)().Single(Function(h) CLng(h("신청Id")) = id)
         Assert.Equal("날짜 착오", CStr(log("정정사유")))
         Assert.Equal(2D, CDec(log("이전일수")))
         Assert.Equal("정정사유를 입력하세요.",
-                     AttendanceRequestQueries.CorrectConfirmedRequest(C, 1, id, "ANNUAL", "연차", 0.125D, mon.AddHours(9), mon.AddHours(11), "", "", "").ErrorMessage)
+                     AttendanceRequestQueries.CorrectConfirmedRequest(CompanyId, 1, id, "ANNUAL", "연차", 0.125D, mon.AddHours(9), mon.AddHours(11), "", "", "").ErrorMessage)
     End Sub
 
     <Fact>
     Public Sub YearGrantSingleBatchAndPolicyBands()
         TestDb.UseStandIn()
-        Dim hireA As New Date(Y - 12, 6, 1), hireB As New Date(Y - 2, 2, 1)
+        Dim hireA As New Date(NextYear - 12, 6, 1), hireB As New Date(NextYear - 2, 2, 1)
         Dim a = NewEmployee("최부여", hireA)
         Dim b = NewEmployee("정일괄", hireB)
-        Assert.True(AttendanceUsageQueries.SaveYearGrant(C, a, Y, 10D, 1D, 0.5D, "개별").Success)
-        Assert.True(AttendanceUsageQueries.SaveYearGrantBatch(C, Y, New List(Of Long) From {a, b}, 15D, 0D, 2D, "일괄").Success)
-        Dim grants = AttendanceUsageQueries.LoadGrantListForYear(C, Y).Rows.Cast(Of DataRow)()
+        Assert.True(AttendanceUsageQueries.SaveYearGrant(CompanyId, a, NextYear, 10D, 1D, 0.5D, "개별").Success)
+        Assert.True(AttendanceUsageQueries.SaveYearGrantBatch(CompanyId, NextYear, New List(Of Long) From {a, b}, 15D, 0D, 2D, "일괄").Success)
+        Dim grants = AttendanceUsageQueries.LoadGrantListForYear(CompanyId, NextYear).Rows.Cast(Of DataRow)()
         Dim ga = grants.Single(Function(g) CLng(g("Id")) = a)
         Assert.Equal({15D, 0D, 2D, 17D}, {CDec(ga("부여일수")), CDec(ga("추가부여일수")), CDec(ga("이월일수")), CDec(ga("잔여근태일"))})
         Assert.Equal("일괄", CStr(ga("비고")))
 
-        ' Tenure on 1 Jan of Y: 11 years (band 11–12: 20 days) and 1 year (band 1–2: 15 days).
+        ' Tenure on 1 Jan of NextYear: 11 years (band 11–12: 20 days) and 1 year (band 1–2: 15 days).
         Dim lines As New List(Of AttendanceUsageQueries.YearGrantLine)
         For Each e In {(a, hireA), (b, hireB)}
-            lines.Add(New AttendanceUsageQueries.YearGrantLine(e.Item1, AttendancePolicyQueries.ResolveGrantDays(C, e.Item2, Y).Value, 0D, 0D, "정책"))
+            lines.Add(New AttendanceUsageQueries.YearGrantLine(e.Item1, AttendancePolicyQueries.ResolveGrantDays(CompanyId, e.Item2, NextYear).Value, 0D, 0D, "정책"))
         Next
-        Assert.True(AttendanceUsageQueries.SaveYearGrantLines(C, Y, lines).Success)
-        Assert.Equal(20D, CDec(AttendanceUsageQueries.LoadYearSummary(C, a, Y)("부여일수")))
-        Assert.Equal(15D, CDec(AttendanceUsageQueries.LoadYearSummary(C, b, Y)("부여일수")))
-        Assert.Equal("연도가 올바르지 않습니다.", AttendanceUsageQueries.SaveYearGrant(C, a, 1999, 1D, 0D, 0D, "").ErrorMessage)
+        Assert.True(AttendanceUsageQueries.SaveYearGrantLines(CompanyId, NextYear, lines).Success)
+        Assert.Equal(20D, CDec(AttendanceUsageQueries.LoadYearSummary(CompanyId, a, NextYear)("부여일수")))
+        Assert.Equal(15D, CDec(AttendanceUsageQueries.LoadYearSummary(CompanyId, b, NextYear)("부여일수")))
+        Assert.Equal("연도가 올바르지 않습니다.", AttendanceUsageQueries.SaveYearGrant(CompanyId, a, 1999, 1D, 0D, 0D, "").ErrorMessage)
     End Sub
 
     <Fact>
     Public Sub ManualAdjustmentAddAndDeleteReopensTheRequest()
         SignInAdmin()
         Dim emp = NewEmployee("한수동", #2022-07-01#)
-        Assert.True(AttendanceUsageQueries.SaveYearGrant(C, emp, Y, 15D, 0D, 0D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 6, 1), "ANNUAL", "연차", 1D, "[수동조정] 추가").Success)
-        Assert.Equal(14D, AttendanceUsageQueries.GetRemainDays(C, emp, Y))
-        Assert.Equal("일수는 0 초과 31 이하입니다.", AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 6, 2), "ANNUAL", "연차", 0D, "").ErrorMessage)
+        Assert.True(AttendanceUsageQueries.SaveYearGrant(CompanyId, emp, NextYear, 15D, 0D, 0D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(CompanyId, emp, New Date(NextYear, 6, 1), "ANNUAL", "연차", 1D, "[수동조정] 추가").Success)
+        Assert.Equal(14D, AttendanceUsageQueries.GetRemainDays(CompanyId, emp, NextYear))
+        Assert.Equal("일수는 0 초과 31 이하입니다.", AttendanceUsageQueries.InsertUsage(CompanyId, emp, New Date(NextYear, 6, 2), "ANNUAL", "연차", 0D, "").ErrorMessage)
 
         Dim mon = Monday(6)
         Dim id = Submitted(emp, "ANNUAL", "연차", 1D, mon.AddHours(9), mon.AddHours(18))
-        Assert.True(AttendanceRequestQueries.Confirm(C, 1, id).Success)
-        Dim usages = AttendanceUsageQueries.LoadUsages(C, emp, Y).Rows.Cast(Of DataRow)().ToList()
-        Assert.True(AttendanceUsageQueries.DeleteUsage(C, CLng(usages(0)("Id"))).Success)
-        Assert.True(AttendanceUsageQueries.DeleteUsage(C, CLng(usages(1)("Id"))).Success)
+        Assert.True(AttendanceRequestQueries.Confirm(CompanyId, 1, id).Success)
+        Dim usages = AttendanceUsageQueries.LoadUsages(CompanyId, emp, NextYear).Rows.Cast(Of DataRow)().ToList()
+        Assert.True(AttendanceUsageQueries.DeleteUsage(CompanyId, CLng(usages(0)("Id"))).Success)
+        Assert.True(AttendanceUsageQueries.DeleteUsage(CompanyId, CLng(usages(1)("Id"))).Success)
 
-        Assert.Empty(Ledger(emp, Y))
-        Assert.Equal("Submitted", CStr(AttendanceRequestQueries.LoadById(C, id)("상태")))
+        Assert.Empty(Ledger(emp, NextYear))
+        Assert.Equal("Submitted", CStr(AttendanceRequestQueries.LoadById(CompanyId, id)("상태")))
     End Sub
 
     <Fact>
     Public Sub MonthAndYearSheetsSumDeductingUsage()
         TestDb.UseStandIn()
         Dim emp = NewEmployee("윤현황", #2018-01-15#)
-        Assert.True(AttendanceUsageQueries.SaveYearGrant(C, emp, Y, 18D, 1D, 2D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 7, 5), "ANNUAL", "연차", 1D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 7, 5), "OTHER", "기타", 0.1D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 7, 20), "ANNUAL", "연차", 0.5D, "").Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 7, 21), "FAMILY", "경조", 1D, "", False).Success)
-        Assert.True(AttendanceUsageQueries.InsertUsage(C, emp, New Date(Y, 9, 1), "ANNUAL", "연차", 2D, "").Success)
+        Assert.True(AttendanceUsageQueries.SaveYearGrant(CompanyId, emp, NextYear, 18D, 1D, 2D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(CompanyId, emp, New Date(NextYear, 7, 5), "ANNUAL", "연차", 1D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(CompanyId, emp, New Date(NextYear, 7, 5), "OTHER", "기타", 0.1D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(CompanyId, emp, New Date(NextYear, 7, 20), "ANNUAL", "연차", 0.5D, "").Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(CompanyId, emp, New Date(NextYear, 7, 21), "FAMILY", "경조", 1D, "", False).Success)
+        Assert.True(AttendanceUsageQueries.InsertUsage(CompanyId, emp, New Date(NextYear, 9, 1), "ANNUAL", "연차", 2D, "").Success)
 
-        Dim month = AttendanceUsageQueries.LoadStatusSheet(C, Y, 7).Rows.Cast(Of DataRow)().Single(Function(x) CLng(x("Id")) = emp)
+        Dim month = AttendanceUsageQueries.LoadStatusSheet(CompanyId, NextYear, 7).Rows.Cast(Of DataRow)().Single(Function(x) CLng(x("Id")) = emp)
         Assert.Equal(1.1D, CDec(month("D05")))
         Assert.Equal(0.5D, CDec(month("D20")))
         Assert.True(IsDBNull(month("D21")))
         Assert.Equal(1.6D, CDec(month("월합계")))
         Assert.Equal({3.6D, 21D, 17.4D, 2D}, {CDec(month("사용일수")), CDec(month("사용가능연차")), CDec(month("잔여연차")), CDec(month("전년이월"))})
 
-        Dim year = AttendanceUsageQueries.LoadStatusYearSheet(C, Y).Rows.Cast(Of DataRow)().Single(Function(x) CLng(x("Id")) = emp)
+        Dim year = AttendanceUsageQueries.LoadStatusYearSheet(CompanyId, NextYear).Rows.Cast(Of DataRow)().Single(Function(x) CLng(x("Id")) = emp)
         Assert.Equal(1.6D, CDec(year("M07")))
         Assert.Equal(2D, CDec(year("M09")))
         Assert.Equal(3.6D, CDec(year("년합계")))
-        ' Eleven months past the January hire anniversary, counted to 31 Dec of Y.
-        Assert.Equal(Y - 2018 + 0.9D, CDec(year("근속년수")))
+        ' Eleven months past the January hire anniversary, counted to 31 Dec of NextYear.
+        Assert.Equal(NextYear - 2018 + 0.9D, CDec(year("근속년수")))
     End Sub
 
     <Fact>
