@@ -403,8 +403,8 @@ Public NotInheritable Class AttendanceRequestQueries
         Return SqlDbHelper.ExecuteInTransaction(Function(conn, tx)
                                                     Dim employeeId As Long = 0
                                                     Dim storedStatus As String = ""
-                                                    Dim statusCode As String = ""
-                                                    Dim statusName As String = ""
+                                                    Dim typeCode As String = ""
+                                                    Dim typeName As String = ""
                                                     Dim requestDays As Decimal = 0D
                                                     Dim startAt As DateTime
                                                     Dim endAt As DateTime
@@ -428,8 +428,8 @@ Public NotInheritable Class AttendanceRequestQueries
                                                             End If
                                                             employeeId = Convert.ToInt64(r("직원Id"))
                                                             storedStatus = Convert.ToString(r("상태"))
-                                                            statusCode = Convert.ToString(r("종류코드"))
-                                                            statusName = Convert.ToString(r("종류명"))
+                                                            typeCode = Convert.ToString(r("종류코드"))
+                                                            typeName = Convert.ToString(r("종류명"))
                                                             requestDays = Convert.ToDecimal(r("일수"))
                                                             startAt = Convert.ToDateTime(r("시작일시"))
                                                             endAt = Convert.ToDateTime(r("종료일시"))
@@ -452,7 +452,7 @@ Public NotInheritable Class AttendanceRequestQueries
 
                                                     ' This is computed before any insert, so a mismatch
                                                     ' in day counts aborts with nothing written.
-                                                    Dim ledgerPlan = BuildConfirmLedgerPlan(companyId, statusCode, requestDays, startAt, endAt)
+                                                    Dim ledgerPlan = BuildConfirmLedgerPlan(companyId, typeCode, requestDays, startAt, endAt)
                                                     If Not ledgerPlan.Success Then
                                                         Return DbExecutionResult.Fail(ledgerPlan.ErrorMessage)
                                                     End If
@@ -478,8 +478,8 @@ Public NotInheritable Class AttendanceRequestQueries
                                                             New SqlParameter("@C", companyId),
                                                             New SqlParameter("@E", employeeId),
                                                             New SqlParameter("@D", de.Key),
-                                                            New SqlParameter("@Code", statusCode),
-                                                            New SqlParameter("@Name", statusName),
+                                                            New SqlParameter("@Code", typeCode),
+                                                            New SqlParameter("@Name", typeName),
                                                             New SqlParameter("@Days", de.Value),
                                                             New SqlParameter("@Note", If(slipReason, "").Trim()),
                                                             New SqlParameter("@Req", requestId),

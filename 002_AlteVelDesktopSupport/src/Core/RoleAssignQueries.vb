@@ -198,26 +198,26 @@ Public NotInheritable Class RoleAssignQueries
                 ' The post-save role set keeps every current role outside the assignable set, plus
                 ' the filtered desired roles. For example, current {DevAdmin, Lead} with desired
                 ' {Exec} gives {DevAdmin, Exec}.
-                Dim addRoleIds As New HashSet(Of Long)()
+                Dim rolesAfterSave As New HashSet(Of Long)()
                 For Each rid In currentRoleIds
-                    If Not assignableRoleIdsInCompany.Contains(rid) Then addRoleIds.Add(rid)
+                    If Not assignableRoleIdsInCompany.Contains(rid) Then rolesAfterSave.Add(rid)
                 Next
                 For Each rid In desiredRoleIds
-                    addRoleIds.Add(rid)
+                    rolesAfterSave.Add(rid)
                 Next
 
                 ' 저장 후 역할 세트에서 DevAdmin이 빠지면 자기 제거/마지막 DevAdmin 보호를 검사한다.
                 Dim hasDevAdminBefore = currentRoleCodes.Contains(RoleDevAdmin)
                 Dim devAdminRoleId As Long = 0
-                Dim hasDevAdminAfterMap = False
+                Dim hasDevAdminAfter = False
                 ' If the company has no active DevAdmin role, the after flag stays False.
                 If roleIdByCode.TryGetValue(RoleDevAdmin, devAdminRoleId) Then
-                    hasDevAdminAfterMap = addRoleIds.Contains(devAdminRoleId)
+                    hasDevAdminAfter = rolesAfterSave.Contains(devAdminRoleId)
                 End If
 
                 ' The check is made before any DELETE, so a refusal leaves the employee's rows
                 ' unchanged.
-                If hasDevAdminBefore AndAlso Not hasDevAdminAfterMap Then
+                If hasDevAdminBefore AndAlso Not hasDevAdminAfter Then
                     If targetEmployeeId = actorEmployeeId Then
                         Return Data.DbExecutionResult.Fail("본인 계정의 DevAdmin 역할은 제거할 수 없습니다.")
                     End If

@@ -1017,9 +1017,9 @@ Namespace Shell.Views
                 ' fit. Example: 7 items, 60 px client height, 18 px rows → 3 visible → max 4. The
                 ' inner Math.Max(1, …) calls keep a zero ItemHeight or zero height from dividing
                 ' by zero or allowing a negative range.
-                Dim kMaxK As Integer = Math.Max(0, list.Items.Count - Math.Max(1, viewH \ Math.Max(1, list.ItemHeight)))
+                Dim maxTopIndex As Integer = Math.Max(0, list.Items.Count - Math.Max(1, viewH \ Math.Max(1, list.ItemHeight)))
                 If nUp IsNot Nothing Then nUp.Enabled = (list.TopIndex > 0)
-                If nDown IsNot Nothing Then nDown.Enabled = (list.TopIndex < kMaxK)
+                If nDown IsNot Nothing Then nDown.Enabled = (list.TopIndex < maxTopIndex)
             End If
         End Sub
 
@@ -1039,8 +1039,8 @@ Namespace Shell.Views
             If list Is Nothing Then Return
             ' Same upper bound as SyncDayListScrollNav and the wheel handler; all three must stay
             ' in step so the ▼ button's enabled state matches what it can do.
-            Dim maxT As Integer = Math.Max(0, list.Items.Count - Math.Max(1, list.ClientSize.Height \ Math.Max(1, list.ItemHeight)))
-            If list.TopIndex < maxT Then
+            Dim maxTopIndex As Integer = Math.Max(0, list.Items.Count - Math.Max(1, list.ClientSize.Height \ Math.Max(1, list.ItemHeight)))
+            If list.TopIndex < maxTopIndex Then
                 list.TopIndex += 1
                 SyncDayListScrollNav(list)
                 OnDayCellClick(list, EventArgs.Empty)
@@ -1158,7 +1158,7 @@ Namespace Shell.Views
                         ln.Name,
                         kindText,
                         ln.FeltText(),
-                        ln.PeriodText(),
+                        ln.LedgerText(),
                         ln.StartTimeText(),
                         ln.EndTimeText()
                     })
@@ -1333,7 +1333,7 @@ Namespace Shell.Views
                 Return If(String.IsNullOrEmpty(felt), "", felt)
             End Function
 
-            Public Function PeriodText() As String
+            Public Function LedgerText() As String
                 If IsCancelled Then Return "취소"
                 Return AttendanceDayExpand.FormatLedgerDisplay(Days)
             End Function

@@ -234,7 +234,7 @@ Namespace Shell.Views
         End Sub
 
         Private Sub ApplyFrozenSummaryColumns()
-            Dim monthIdx As Integer = 0
+            Dim frozenCount As Integer = 0
             For i As Integer = _grid.Cols.Fixed To _grid.Cols.Count - 1
                 Dim nm As String = _grid.Cols(i).Name
                 If nm IsNot Nothing Then
@@ -242,13 +242,13 @@ Namespace Shell.Views
                        String.Equals(nm, "년합계", StringComparison.Ordinal) Then
                         Exit For
                     End If
-                    If _grid.Cols(i).Visible Then monthIdx += 1
+                    If _grid.Cols(i).Visible Then frozenCount += 1
                 End If
             Next
             ' Freezes the visible columns to the left of the first month or 년합계 column. Hidden
             ' columns such as 사용가능연차 are not counted, and columns with a null name neither count
             ' nor end the scan.
-            _grid.Cols.Frozen = Math.Max(_grid.Cols.Fixed, monthIdx)
+            _grid.Cols.Frozen = Math.Max(_grid.Cols.Fixed, frozenCount)
         End Sub
 
         ''' <summary>
