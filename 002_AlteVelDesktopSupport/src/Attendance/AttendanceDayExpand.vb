@@ -173,8 +173,8 @@ Public NotInheritable Class AttendanceDayExpand
             minutes = -minutes
         End If
 
-        Dim dValue As Integer = CInt(CLng(minutes) \ 1440)
-        Dim minutesRem As Integer = CInt(CLng(minutes) Mod 1440)
+        Dim dValue As Integer = minutes \ 1440
+        Dim minutesRem As Integer = minutes Mod 1440
         Dim hValue As Integer = minutesRem \ 60
         Dim mValue As Integer = minutesRem Mod 60
 
@@ -218,8 +218,8 @@ Public NotInheritable Class AttendanceDayExpand
         Dim dayMinutesInt As Integer = CInt(dayMinutes)
         If dayMinutesInt <= 0 Then dayMinutesInt = 480
 
-        Dim dValue As Integer = CInt(CLng(totalMinutesInt) \ dayMinutesInt)
-        Dim minutesRem As Integer = CInt(CLng(totalMinutesInt) Mod dayMinutesInt)
+        Dim dValue As Integer = totalMinutesInt \ dayMinutesInt
+        Dim minutesRem As Integer = totalMinutesInt Mod dayMinutesInt
         Dim hValue As Integer = minutesRem \ 60
         Dim mValue As Integer = minutesRem Mod 60
 
@@ -487,7 +487,7 @@ Public NotInheritable Class AttendanceDayExpand
         If typeFraction <= 0D Then Return DayBasisMinutes
         Dim snapMin As Integer = TimeSnapMinutes(typeCode)
         If snapMin <= 0 Then Return DayBasisMinutes
-        Return CType(snapMin, Decimal) / typeFraction
+        Return snapMin / typeFraction
     End Function
 
     ''' <summary>

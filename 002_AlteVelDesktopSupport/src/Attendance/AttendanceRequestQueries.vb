@@ -626,11 +626,9 @@ Public NotInheritable Class AttendanceRequestQueries
         End If
 
         Dim reason As String = (If(cancelReason, "")).Trim()
-        Dim [from] As DateTime = cancelFromDate
-        Dim note As String = cancelNote
         If reason.Length = 0 Then Return DbExecutionResult.Fail("취소사유를 입력하세요.")
         ' 취소시작일은 오늘 이후만 (과거 제외)
-        If [from].Date < DateTime.Today Then
+        If cancelFromDate.Date < DateTime.Today Then
             Return DbExecutionResult.Fail("취소 시작일은 오늘 이후만 가능합니다.")
         End If
 
@@ -663,7 +661,7 @@ Public NotInheritable Class AttendanceRequestQueries
                                                         "WHERE 신청Id=@Id AND 취소여부=0 AND 사용일>=@From",
                                                         0,
                                                         New SqlParameter("@Id", requestId),
-                                                        New SqlParameter("@From", [from].Date))
+                                                        New SqlParameter("@From", cancelFromDate.Date))
                                                     If remain <= 0 Then
                                                         Return DbExecutionResult.Fail("취소할 잔여 사용일이 없습니다. 취소 시작일을 확인하세요.")
                                                     End If
@@ -675,9 +673,9 @@ Public NotInheritable Class AttendanceRequestQueries
                                                         "상태=N'CancelSubmitted', 취소시작일=@From, 취소사유=@Reason, 취소비고=@Note, " &
                                                         "수정일시=SYSUTCDATETIME() " &
                                                         "WHERE Id=@Id AND 회사Id=@C AND 상태 IN (N'Confirmed', N'PartialCancelled')",
-                                                        New SqlParameter("@From", [from].Date),
+                                                        New SqlParameter("@From", cancelFromDate.Date),
                                                         New SqlParameter("@Reason", reason),
-                                                        New SqlParameter("@Note", If(note, "").Trim()),
+                                                        New SqlParameter("@Note", If(cancelNote, "").Trim()),
                                                         New SqlParameter("@Id", requestId),
                                                         New SqlParameter("@C", companyId))
                                                     If n = 0 Then Return DbExecutionResult.Fail("취소 상신에 실패했습니다.")
@@ -815,7 +813,6 @@ Public NotInheritable Class AttendanceRequestQueries
         If newEndAt < newStartAt Then Return DbExecutionResult.Fail("종료일시가 시작일시보다 빠를 수 없습니다.")
 
         Dim slip As String = (If(newSlipReason, "")).Trim()
-        Dim noteText As String = correctNote
 
         Dim workStart As TimeSpan, workEnd As TimeSpan, lunchStart As TimeSpan, lunchEnd As TimeSpan
         AttendancePolicyQueries.GetDefaultWorkHours(companyId, workStart, workEnd)
@@ -949,7 +946,7 @@ Public NotInheritable Class AttendanceRequestQueries
                                                         New SqlParameter("@OSlip", (If(oldSlip, "")).Trim()),
                                                         New SqlParameter("@NSlip", slip),
                                                         New SqlParameter("@Reason", reason),
-                                                        New SqlParameter("@Note", (If(noteText, "")).Trim()))
+                                                        New SqlParameter("@Note", (If(correctNote, "")).Trim()))
 
                                                     Return DbExecutionResult.Ok(updReq)
                                                 End Function)

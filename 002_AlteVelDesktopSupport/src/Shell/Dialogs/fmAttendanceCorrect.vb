@@ -127,7 +127,7 @@ Public Class fmAttendanceCorrect
         End If
 
         Dim typeCode As String = Convert.ToString(_cboType.SelectedValue)
-        Dim typeName As String = Convert.ToString(_cboType.Text)
+        Dim typeName As String = _cboType.Text
 
         Dim dr As DialogResult = MessageBox.Show(
             "종류: " & typeName & Environment.NewLine &

@@ -191,19 +191,16 @@ Namespace Shell.Dialogs
                 ' Capping at Maximum (31) keeps the later Value assignment from throwing.
                 If typeDays > _numDays.Maximum Then typeDays = _numDays.Maximum
 
-                Dim syncedValue = typeDays
-                Dim syncedDecimalPlaces = CountDecimalPlaces(typeDays)
-
                 _numDays.Enabled = True
                 ' Display precision follows the unit. A unit with more than three decimals would
                 ' show rounded.
-                _numDays.DecimalPlaces = syncedDecimalPlaces
+                _numDays.DecimalPlaces = CountDecimalPlaces(typeDays)
                 ' Minimum must drop before Value is set, because Value has to lie within
                 ' Minimum..Maximum. If the previous type left Minimum at 1 and the new type is
                 ' 0.125, setting Value first would throw ArgumentOutOfRangeException.
                 _numDays.Minimum = 0.001D
                 _numDays.Increment = typeDays
-                _numDays.Value = syncedValue
+                _numDays.Value = typeDays
                 ' Raising Minimum last makes one conversion unit the smallest entry. With 0.125,
                 ' the arrows step 0.125 → 0.25 → 0.375 and never go below 0.125.
                 If typeDays > 0D Then _numDays.Minimum = typeDays
