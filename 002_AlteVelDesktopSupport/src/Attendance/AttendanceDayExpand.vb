@@ -50,7 +50,7 @@ Public NotInheritable Class AttendanceDayExpand
             If roundedCalendar >= 1D AndAlso Math.Abs(days - roundedCalendar) < 0.02D Then
                 Return roundedCalendar.ToString("0", CultureInfo.InvariantCulture) & "일"
             End If
-            Return FormatLeaveSpan(days, 480D)
+            Return FormatLeaveSpan(days, DayBasisMinutes)
         End If
 
         Dim typeKey As String = (If(typeCode, "")).Trim().ToUpperInvariant()
@@ -203,8 +203,8 @@ Public NotInheritable Class AttendanceDayExpand
 ''' 저장 조정·목록·인쇄 등에서 <paramref name="days"/> 값을 포맷한다.
 ''' 도별장 거래는 일수 중심, 근무 기간은 분→일 환산을 사용한다.
 ''' </summary>
-    Public Shared Function FormatLeaveSpan(days As Decimal, Optional dayMinutes As Decimal = 480D) As String
-        If dayMinutes <= 0D Then dayMinutes = 480D
+    Public Shared Function FormatLeaveSpan(days As Decimal, Optional dayMinutes As Decimal = DayBasisMinutes) As String
+        If dayMinutes <= 0D Then dayMinutes = DayBasisMinutes
         Dim sign As String = ""
         Dim value As Decimal = days
         If value < 0D Then
@@ -461,7 +461,7 @@ Public NotInheritable Class AttendanceDayExpand
 
     ''' <summary>순근무 분 → 잔여 차감 일수(연차 기준 비율 0.125로 환산).</summary>
     Public Shared Function NetWorkMinutesToDays(minutes As Decimal) As Decimal
-        Return MinutesToPolicyDays(minutes, "ANNUAL", 0.125D)
+        Return MinutesToPolicyDays(minutes, "ANNUAL", DaysPerWorkHour)
     End Function
 
     ''' <summary>
@@ -565,7 +565,7 @@ Public NotInheritable Class AttendanceDayExpand
         ' 3.5 h gives "3시간 30분".
         Dim hours As Decimal = CType((endAt - startAt).TotalHours, Decimal)
         If hours > 0D AndAlso startAt.Date = endAt.Date Then
-            Return FormatLeaveSpan(hours / 8D, 480D)
+            Return FormatLeaveSpan(hours / 8D, DayBasisMinutes)
         End If
 
         Dim daysCount As Integer
@@ -657,7 +657,7 @@ Public NotInheritable Class AttendanceDayExpand
         If typeFraction > 0D Then
             Return MinutesToPolicyDays(minutes, typeCode, typeFraction)
         End If
-        Return Math.Round(minutes / 480D, 3, MidpointRounding.AwayFromZero)
+        Return Math.Round(minutes / LateDayMinutes, 3, MidpointRounding.AwayFromZero)
     End Function
 
     Public Shared Function FormatLateDays(days As Decimal) As String

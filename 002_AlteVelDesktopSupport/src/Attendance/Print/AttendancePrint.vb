@@ -43,7 +43,7 @@ Namespace Attendance.Print
                 ElseIf String.Equals(typeCode, "ANNUAL", StringComparison.OrdinalIgnoreCase) Then
                     ' This fallback applies only to ANNUAL, and only when 일수환산 is missing or null.
                     ' Other types without that column pass 0.
-                    convertedDays = 0.125D
+                    convertedDays = AttendanceDayExpand.DaysPerWorkHour
                 End If
                 Dim workStart As TimeSpan? = Nothing
                 Dim workEnd As TimeSpan? = Nothing
@@ -377,7 +377,7 @@ Namespace Attendance.Print
                     If row.Table.Columns.Contains("일수환산") AndAlso row("일수환산") IsNot DBNull.Value Then
                         convertedDays = Convert.ToDecimal(row("일수환산"), CultureInfo.InvariantCulture)
                     ElseIf String.Equals(typeCode, "ANNUAL", StringComparison.OrdinalIgnoreCase) Then
-                        convertedDays = 0.125D
+                        convertedDays = AttendanceDayExpand.DaysPerWorkHour
                     End If
                     Dim workStart As TimeSpan? = Nothing
                     Dim workEnd As TimeSpan? = Nothing

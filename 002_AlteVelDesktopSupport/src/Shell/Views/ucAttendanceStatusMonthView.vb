@@ -489,8 +489,8 @@ Public Class ucAttendanceStatusMonthView
 
     Private Sub UpdateFontButtonEnabled()
         ' The buttons turn off at ±5. With the 9 pt base that is 4 pt to 14 pt.
-        _btnFontMinus.Enabled = (_fontDelta > -5)
-        _btnFontPlus.Enabled = (_fontDelta < 5)
+        _btnFontMinus.Enabled = (_fontDelta > -SupportClientSettings.FontDeltaMax)
+        _btnFontPlus.Enabled = (_fontDelta < SupportClientSettings.FontDeltaMax)
     End Sub
 
     Private Sub ApplyGridFont()

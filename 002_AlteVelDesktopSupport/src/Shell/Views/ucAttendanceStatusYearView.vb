@@ -475,9 +475,9 @@ Namespace Shell.Views
         End Sub
 
         Private Sub UpdateFontButtonEnabled()
-            ' The buttons are disabled at the ±5 step limits, which are fixed here.
-            _btnFontMinus.Enabled = _fontDelta > -5
-            _btnFontPlus.Enabled = _fontDelta < 5
+            ' The buttons are disabled at the ±5 step limits (SupportClientSettings.FontDeltaMax).
+            _btnFontMinus.Enabled = _fontDelta > -SupportClientSettings.FontDeltaMax
+            _btnFontPlus.Enabled = _fontDelta < SupportClientSettings.FontDeltaMax
         End Sub
 
         Private Sub ApplyGridFont()

@@ -271,7 +271,7 @@ Partial Public Class ucEmployeeMasterView
         _currentId = employeeId
         Dim displayEmpNo As String = EmployeeQueries.DisplayEmpNo(Convert.ToString(dr("직원번호")))
         ' Reset to 4, because FillSuggestedEmpNo may have widened it.
-        _txtNo.MaxLength = 4
+        _txtNo.MaxLength = EmployeeQueries.EmpNoDigits
         _txtNo.Text = displayEmpNo
         _txtName.Text = Convert.ToString(dr("이름"))
         _txtTitle.Text = Convert.ToString(dr("표시직책"))
@@ -373,7 +373,7 @@ Partial Public Class ucEmployeeMasterView
             _txtNo.MaxLength = nextNo.Length
         End If
         _txtNo.Text = nextNo
-        _txtNo.MaxLength = Math.Max(maxLen, 4)
+        _txtNo.MaxLength = Math.Max(maxLen, EmployeeQueries.EmpNoDigits)
         _lblStatus.Text = "사번 제안: " & nextNo
     End Sub
 
@@ -381,7 +381,7 @@ Partial Public Class ucEmployeeMasterView
         _currentId = 0
         _linkedErpId = ""
         _txtNo.Clear()
-        _txtNo.MaxLength = 4
+        _txtNo.MaxLength = EmployeeQueries.EmpNoDigits
         _txtName.Clear()
         _txtTitle.Clear()
         If _cboOrg.Items.Count > 0 Then _cboOrg.SelectedIndex = 0

@@ -165,8 +165,8 @@ Namespace Shell.Views
         End Function
 
         Private Shared Function BuildFontNud(nud As NumericUpDown, tip As String) As Control
-            nud.Minimum = -5
-            nud.Maximum = 5
+            nud.Minimum = -SupportClientSettings.FontDeltaMax
+            nud.Maximum = SupportClientSettings.FontDeltaMax
             nud.DecimalPlaces = 0
             nud.Increment = 1
             nud.Width = 80
