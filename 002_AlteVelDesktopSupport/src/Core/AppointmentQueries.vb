@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports AlteVel.DesktopSupport.Core.Data
 
 Namespace Core
-''' <summary>Phase 4-4: 발령·조직 연동 조회·서버 상태 변경(직원 등록/수정/퇴사/일괄 조직이동).</summary>
+''' <summary>발령·조직 연동 조회·서버 상태 변경(직원 등록/수정/퇴사/일괄 조직이동).</summary>
 Public NotInheritable Class AppointmentQueries
     Public Const TypeInitial As String = "초기"
     Public Const TypeAssign As String = "배치"

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports AlteVel.DesktopSupport.Core.Data
 
 Namespace Core
-''' <summary>Phase 4-3: 조직 조회·CRUD (Supp조직).</summary>
+''' <summary>조직 조회·CRUD (Supp조직).</summary>
 Public NotInheritable Class OrganizationQueries
     Private Sub New()
     End Sub
