@@ -19,7 +19,7 @@ namespace LiteReport.Engine.Layout
         }
 
         /// <summary>
-        /// 규칙 문서(7–8장) — Column/Row는 가로세로와 무관하게 칸의 행·열 인덱스다.
+        /// Column/Row는 가로세로와 무관하게 칸의 행·열 인덱스다.
         /// 페이지 방향·용지 크기는 유효 W/H에만 반영된다.
         /// </summary>
         public static LayoutResult Recalculate(PageSetup page, GridSetup grid)

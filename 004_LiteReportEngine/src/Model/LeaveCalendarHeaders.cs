@@ -3,7 +3,7 @@ using System.Globalization;
 namespace LiteReport.Engine.Model;
 
 /// <summary>
-/// <c>LeaveTable</c> 월간 날짜 헤더·제목(1~31일) — 앱 로직이 호출하는 유틸([README] 엔진 vs 앱 로직).
+/// <c>LeaveTable</c> 월간 날짜 헤더·제목(1~31일) — 앱 로직이 호출하는 유틸.
 /// JSON 템플릿만으로는 연·월에 따른 요일·토일 색을 만들 수 없어 C# 헬퍼로 고정한다.
 /// </summary>
 public static class LeaveCalendarHeaders

@@ -8,7 +8,7 @@ namespace LiteReport.Engine.Model;
 /// 실제 용지 전체 크기</b>입니다. 디자이너 <b>1×1 칸 안쪽</b>( <see cref="LayoutResult"/> 의
 /// <see cref="CellRect.DesignRect"/>)은 1×2 셀 분할로 세로가 용지보다 훨씬 짧아질 수 있고, 엔진이
 /// 그리기 타일(<see cref="CellRect.OuterRect"/>)을 더 키우는 경우도 있어 요소의
-/// <c>FillY</c>는 참고만 하세요(README「용지 길이 vs 편집 칸」).
+/// <c>FillY</c>는 참고만 하세요.
 /// </summary>
 public sealed class PageSetup
 {
