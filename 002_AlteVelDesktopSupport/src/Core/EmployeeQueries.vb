@@ -135,7 +135,7 @@ Namespace Core
                     If newId <= 0 Then Return DbExecutionResult.Fail("등록에 실패했습니다.")
                     createdId = newId
                     Dim moveDate = If(hireDate.HasValue, hireDate.Value.Date, Date.Today)
-                    Return AppointmentQueries.SyncOrganizationChange(conn, tx, companyId, newId, orgId, moveDate, "초기")
+                    Return AppointmentQueries.SyncOrganizationChange(conn, tx, companyId, newId, orgId, moveDate, AppointmentQueries.TypeInitial)
                 End Function)
             If result.Success Then outNewId = createdId
             Return result
@@ -178,7 +178,7 @@ Namespace Core
                         New SqlParameter("@LeaveEx", If(leaveExcluded, 1, 0)))
                     If rows <= 0 Then Return DbExecutionResult.Fail("직원이 없습니다.")
                     Return AppointmentQueries.SyncOrganizationChange(
-                        conn, tx, companyId, employeeId, orgId, Date.Today, "전보")
+                        conn, tx, companyId, employeeId, orgId, Date.Today, AppointmentQueries.TypeTransfer)
                 End Function)
         End Function
 
