@@ -338,8 +338,6 @@ Public Class fmSlipElectronicballastUsage
     End Sub
 
     Private Sub fmSlipProductionRequestComplete_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
-        Dim KeyPreviews As Object
-        Dim DayListKeyPreviews As Object
         Select Case e.KeyCode
             Case Keys.F3
                 btnNew_Click(sender, e)
@@ -347,22 +345,17 @@ Public Class fmSlipElectronicballastUsage
                 ' F5 and F9 do nothing while the matching button is disabled, so the shortcuts
                 ' follow the same rule as the buttons.
                 If btnSave.Enabled = False Then Exit Sub
-                KeyPreviews = True
                 btnSave_Click(sender, e)
-                KeyPreviews = False
             Case Keys.F6
                 btnRequestSlipNo_Click(sender, e)
             Case Keys.F7
             Case Keys.F9
                 If btnDelete.Enabled = False Then Exit Sub
-                KeyPreviews = True
                 btnDelete_Click(sender, e)
-                KeyPreviews = False
             Case Keys.F11 And e.Control
                 ' 현재처리 : Ctrl - F11
                 Exit Sub
             Case Keys.F11
-                DayListKeyPreviews = False
                 fGridDayList.Focus()
                 fGridDayList_Click(sender, e)
             Case Keys.F12
@@ -539,7 +532,6 @@ Public Class fmSlipElectronicballastUsage
     End Sub
 
     Private Sub fGridDayList_AfterRowColChange(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles fGridDayList.AfterRowColChange
-        Dim test As Object
         Dim IsValid As Boolean
         Try
             ' The form is cleared on every row change. A slip is loaded only when both the old and
@@ -554,7 +546,6 @@ Public Class fmSlipElectronicballastUsage
 
             If IsValid Then
                 ReloadSlipData(e.NewRange.r1)
-                test = True
             End If
         Catch ex As Exception
         End Try
@@ -570,7 +561,6 @@ Public Class fmSlipElectronicballastUsage
     ''' and both buttons are re-enabled.
     ''' </summary>
     Private Sub SlipInit()
-        Dim i As Object = False
         fGrid.Rows.Count = 1
         fGrid.Clear(C1.Win.C1FlexGrid.ClearFlags.UserData)
         fGrid.Rows.Add()

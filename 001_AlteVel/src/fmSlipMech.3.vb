@@ -378,15 +378,13 @@ Partial Public Class fmSlipMech
     End Sub
 
     Private Sub fmSlipMech_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        Dim bStripOnly As Object
         Select Case e.KeyCode
 
             Case Keys.F3
                 Call btnNew_Click(sender, e)
             Case Keys.F5
-                If btnSave.Enabled = False Then Exit Sub Else bStripOnly = True
+                If btnSave.Enabled = False Then Exit Sub
                 Call btnSave_Click(sender, e)
-                bStripOnly = False
             Case Keys.F6
 
                 Call btnProductionRequestLoad_Click(sender, e)
@@ -400,16 +398,14 @@ Partial Public Class fmSlipMech
                 Call btnSlipMove_Click(sender, e)
 
             Case Keys.F9
-                If btnDelete.Enabled = False Then Exit Sub Else bStripOnly = True
+                If btnDelete.Enabled = False Then Exit Sub
                 Call btnDelete_Click(sender, e)
-                bStripOnly = False
 
             Case Keys.F11 And e.Control = True
                 Call lblOption_DoubleClick(sender, e) '/* 옵션열기
 
             Case Keys.F11
 
-                bStripOnly = False
                 Call fGridDayList.Focus()
                 Call fGridDayList_Click(sender, e)
 

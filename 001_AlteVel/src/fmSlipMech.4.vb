@@ -179,7 +179,6 @@ Partial Public Class fmSlipMech
             ' A move from or to an invalid range leaves the editor cleared rather than loaded.
             If e.OldRange.IsValid AndAlso e.NewRange.IsValid Then
                 ReloadSlipData(e.NewRange.r1)
-                Dim bChange As Object = True
             End If
         Catch ex As Exception
 
@@ -191,7 +190,6 @@ Partial Public Class fmSlipMech
     End Sub
 
     Private Sub SlipInit()
-        Dim IsSent As Object = False
 
         ' Only the header row is kept; user data is cleared and then one empty detail row is added
         ' for entry.

@@ -248,7 +248,6 @@ Public Class fmSlipMechDC
 
 
     Private Sub fmSlipMech_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        Dim IsKeyCall As Boolean
 
         Select Case e.KeyCode
             ' e.Control is a Boolean that converts to -1 when True, so this value is F11 only
@@ -262,16 +261,11 @@ Public Class fmSlipMechDC
             Case Keys.F5
                 ' The shortcuts respect the buttons' Enabled state, the same as clicking.
                 If btnSave.Enabled = False Then Exit Sub
-                IsKeyCall = True
                 btnSave_Click(sender, e)
-                IsKeyCall = False
             Case Keys.F9
                 If btnDelete.Enabled = False Then Exit Sub
-                IsKeyCall = True
                 btnDelete_Click(sender, e)
-                IsKeyCall = False
             Case Keys.F11
-                Dim IsFocus As Boolean = False
 
                 fGridDayList.Focus()
                 fGridDayList_Click(sender, e)
@@ -478,7 +472,6 @@ Public Class fmSlipMechDC
             ' valid, otherwise the form stays empty.
             If e.OldRange.IsValid AndAlso e.NewRange.IsValid Then
                 Call ReloadSlipData(e.NewRange.r1)
-                Dim ddd As Boolean = True
             End If
 
         Catch ex As Exception
@@ -486,7 +479,6 @@ Public Class fmSlipMechDC
 
     End Sub
     Private Sub SlipInit()
-        Dim IsMixed As Boolean = False
 
 
         lblSlipCode.Text = ""

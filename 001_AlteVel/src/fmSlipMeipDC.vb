@@ -189,8 +189,6 @@ Public Class fmSlipMeipDC
     End Sub
 
     Private Sub fmSlipMech_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        Dim SendByCode As Object
-        Dim SendByKey As Object
         Select Case e.KeyCode
             ' Keys.F11 And e.Control is F11 only while Control is held, so Ctrl+F11 stops here and
             ' does nothing. Without Control the value is 0, and plain F11 reaches the F11 case
@@ -204,21 +202,16 @@ Public Class fmSlipMeipDC
                 If btnSave.Enabled = False Then
                     Exit Sub
                 Else
-                    SendByCode = True
                     Call btnSave_Click(sender, e)
-                    SendByCode = False
                 End If
             Case Keys.F9
                 If btnDelete.Enabled = False Then
                     Exit Sub
                 Else
-                    SendByCode = True
                     Call btnDelete_Click(sender, e)
-                    SendByCode = False
                 End If
 
             Case Keys.F11
-                SendByKey = False
                 fGridDayList.Focus()
                 Call fGridDayList_Click(sender, e)
             Case Keys.F12
@@ -403,17 +396,14 @@ Public Class fmSlipMeipDC
             ' The form is cleared even when no slip gets loaded. A slip is loaded only when both
             ' the old and the new selection are valid.
             Call SlipInit()
-            Dim Carry_Next_Flag As Object
             If e.OldRange.IsValid = True AndAlso e.NewRange.IsValid = True Then
                 ReloadSlipData(e.NewRange.r1)
-                Carry_Next_Flag = True
             End If
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub SlipInit()
-        Dim Carry_Next_Flag As Object = False
         lblSlipCode.Text = ""
         txtClientName.Text = ""
         lblClientCode.Text = ""
