@@ -2,17 +2,14 @@ Imports System.Windows.Forms
 
 Public Class fmFindEMP
     Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click
-        Dim iChk As Boolean = True
-
         Try
 
             '2014-06-10,추가(퇴사자 제외)
             Select Case chk퇴사제외.Checked
                 Case False
                     Me.사용자검색TableAdapter.Fill(Me.VELTAFEN21DBDataSet.사용자검색, "%" + txtEmpName.Text.Trim + "%")
-                ' iChk is always True, so this branch runs when the box is checked, which is its
-                ' default.
-                Case iChk
+                ' This branch runs when the box is checked, which is its default.
+                Case True
                     Me.사용자검색TableAdapter.FillByFindCurrentEmp(Me.VELTAFEN21DBDataSet.사용자검색, "%" + txtEmpName.Text.Trim + "%")
             End Select
             '2014-06-10,추가(퇴사자 제외)

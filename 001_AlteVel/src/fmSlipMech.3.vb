@@ -105,11 +105,11 @@ Partial Public Class fmSlipMech
                 fGrid.Item(fGrid.Row, "단가") = CInt(ReciveValue1)
                 fGrid.Col = fGrid.Cols("내부비고").Index
 
-            Case 67 And e.Control = True '67 = asc("C")
+            Case Keys.C And e.Control = True
                 If fGrid.Row < 1 Then Exit Sub
 
                 Call ClipboardSet(fGrid.Item(fGrid.Row, "품목코드"))
-            Case 86 And e.Control = True '86 = asc("V")
+            Case Keys.V And e.Control = True
                 If fGrid.Row < 1 Then Exit Sub
                 fGrid.Col = fGrid.Cols("품명").Index
                 fGrid.StartEditing()
