@@ -10,14 +10,10 @@ Partial Public Class fmCustomConditionReport
 
 #Region "사용자 정의 함수"
     Private Function MakeSqlWhere(ByVal TypeString As String) As String
-        Dim SQLQuery As String = ""
         Dim SortString As String = ""
         MakeSqlWhere = ""
 
-        Dim sb As System.Text.StringBuilder = Nothing
-        If sb Is Nothing Then
-            sb = New System.Text.StringBuilder
-        End If
+        Dim sb As New System.Text.StringBuilder
 
         sb.Append("    ")
 
@@ -201,9 +197,7 @@ Partial Public Class fmCustomConditionReport
         Next
         sb.Append("    " & SortString)
 
-        SQLQuery = sb.ToString
-
-        MakeSqlWhere = SQLQuery
+        MakeSqlWhere = sb.ToString
     End Function
 
     Private Shared Function EscapeSqlText(ByVal value As Object) As String

@@ -64,7 +64,7 @@ Public Class fmSlipElectronicballastUsage
     ''' </summary>
     Private Function DeleteSlip() As Boolean
         Dim sqlQry As String = ""
-        Dim RowsAffected As Integer
+        Dim InsertResult As Integer
         DeleteSlip = False
 
         sqlQry = MakeSqlDelete()
@@ -73,8 +73,8 @@ Public Class fmSlipElectronicballastUsage
         Try
             ' The delete batch goes through the same RunQryInsert entry point as the save batches,
             ' with the same return codes.
-            RowsAffected = modDatabase.RunQryInsert(sqlQry)
-            Select Case RowsAffected
+            InsertResult = modDatabase.RunQryInsert(sqlQry)
+            Select Case InsertResult
                 Case 0
                     DeleteSlip = True
                 Case -1 '개발자가 버그가 있는것 - Transaction까지 Rollback 처리 된것임.....
@@ -92,7 +92,7 @@ Public Class fmSlipElectronicballastUsage
     ''' </summary>
     Private Function SaveSlip(ByVal st As EnumSaveType) As Boolean
         Dim sqlQry As String = ""
-        Dim RowsAffected As Integer = 1
+        Dim InsertResult As Integer = 1
         SaveSlip = False
 
         Select Case st
@@ -105,8 +105,8 @@ Public Class fmSlipElectronicballastUsage
         End Select
         System.Diagnostics.Debug.Print(sqlQry)
         Try
-            RowsAffected = modDatabase.RunQryInsert(sqlQry)
-            Select Case RowsAffected
+            InsertResult = modDatabase.RunQryInsert(sqlQry)
+            Select Case InsertResult
                 Case 0
                     SaveSlip = True
                     System.Diagnostics.Debug.Print(modGlobalVal.ReciveValue1)

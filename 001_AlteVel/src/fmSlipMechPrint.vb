@@ -192,10 +192,10 @@ Partial Public Class fmSlipMech
 
     Private Function AddLoadRequestSlip(ByVal ReqSlipNo As String, ByVal LoadType As modVar.SlipListAddType) As String
 
-        Dim TmpMsg As String = ""
+        Dim LoadedSlipNo As String = ""
 
         If ReqSlipNo = "" Then
-            Return TmpMsg
+            Return LoadedSlipNo
         End If
 
         Dim SendMsg As String
@@ -260,7 +260,7 @@ Partial Public Class fmSlipMech
 
                     ' The request number is returned only on the 1 path. Any other result returns
                     ' "", and that clears txtProductionRequest.
-                    TmpMsg = ReqSlipNo
+                    LoadedSlipNo = ReqSlipNo
                 Case -1
                     OleRdr.Close()
                 Case Else
@@ -271,7 +271,7 @@ Partial Public Class fmSlipMech
             Debug.Print(ex.Message)
         End Try
 
-        Return TmpMsg
+        Return LoadedSlipNo
 
     End Function
 
