@@ -532,19 +532,12 @@ Public Class fmSlipElectronicballastUsage
     End Sub
 
     Private Sub fGridDayList_AfterRowColChange(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles fGridDayList.AfterRowColChange
-        Dim IsValid As Boolean
         Try
             ' The form is cleared on every row change. A slip is loaded only when both the old and
             ' new ranges are valid. The first selection after a refill therefore loads nothing
             ' here, and ReloadDailyLIst loads row 1 itself.
             SlipInit()
-            If Not e.OldRange.IsValid Then
-                IsValid = False
-            Else
-                IsValid = e.NewRange.IsValid
-            End If
-
-            If IsValid Then
+            If e.OldRange.IsValid AndAlso e.NewRange.IsValid Then
                 ReloadSlipData(e.NewRange.r1)
             End If
         Catch ex As Exception
