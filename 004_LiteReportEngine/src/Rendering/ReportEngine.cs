@@ -193,7 +193,8 @@ namespace LiteReport.Engine.Rendering
                                 drawnRows += n;
                             }
 
-                            // 이 페이지에서 한 행도 그리지 못했는데 더 그릴 행이 남아 있으면 진행 불가
+                            // 이 페이지에서 한 행도 그리지 못했는데 더 그릴 행이 남아 있으면 진행 불가. 첫 페이지는
+                            // 연속 페이지 전용 표가 아직 행을 쓰지 않으므로 2페이지부터 본다.
                             if (drawnRows == 0 && pageNumber > 1 && HasRemainingRows(document, data, cursors))
                             {
                                 return RenderResult.Fail(
