@@ -37,7 +37,7 @@ Partial Public Class fmCustomConditionReport
             .SelectedIndex = 0
         End With
         With grdCondition
-            .Cols("필드").ComboList = "전표번호|업체코드|업체명|현장명|담당전화|품목코드|품명|수량|작성자|내역비고|구분1|구분2|구분3"
+            .Cols("필드").ComboList = "담당|전표번호|업체코드|업체명|현장명|담당전화|품목코드|품명|수량|작성자|내역비고|구분1|구분2|구분3"
         End With
         richSql.Text = MakeSqlWhere(cboSelectJob.SelectedValue.ToString)
 
