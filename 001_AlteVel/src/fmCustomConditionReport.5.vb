@@ -143,7 +143,7 @@ Partial Public Class fmCustomConditionReport
                         End If
                     Case Else
                         If IsNumeric(grdCondition(lp, "조건값")) Then
-                            sb.Append("    " & grdCondition(lp, "필드") & " " & grdCondition(lp, "조건") & " " & grdCondition(lp, "조건값"))
+                            sb.Append("    " & grdCondition(lp, "필드") & " " & grdCondition(lp, "조건") & " " & CDbl(grdCondition(lp, "조건값")).ToString("R", System.Globalization.CultureInfo.InvariantCulture))
                         Else
                             sb.Append("    " & grdCondition(lp, "필드") & " " & grdCondition(lp, "조건") & " '" & EscapeSqlText(grdCondition(lp, "조건값")) & "'")
                         End If

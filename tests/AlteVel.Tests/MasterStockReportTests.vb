@@ -166,7 +166,7 @@ Public Class MasterStockReportTests
         Scalar("INSERT INTO [sale-sub] ([sale no], code, 수량, 단가) VALUES (@p0, 'g1', 3, 1000)", s1)
         Scalar("INSERT INTO [sale-sub] ([sale no], code, 수량, 단가) VALUES (@p0, 'g2', 2, 500)", s1)
         Scalar("INSERT INTO [sale-sub] ([sale no], code, 수량, 단가) VALUES (@p0, 'g1', 9, 100)", s2)
-        Using fm As New fmCustomConditionReport()
+        Using fm As New fmCustomConditionReport(), answers As New DialogAnswers()
             fm.Show()
             Application.DoEvents()
             fm.cboSelectJob.SelectedValue = "매출"
@@ -176,6 +176,11 @@ Public Class MasterStockReportTests
             fm.grdCondition(1, "조건") = "="
             fm.grdCondition(1, "조건값") = client
             fm.grdCondition(1, "정렬") = "기본"
+            ' A number typed with a thousands separator is written as a plain number.
+            fm.grdCondition(2, "필드") = "수량"
+            fm.grdCondition(2, "조건") = "<"
+            fm.grdCondition(2, "조건값") = "1,000"
+            fm.grdCondition(2, "정렬") = "기본"
             Run(fm, "btnResult_Click", Nothing, EventArgs.Empty)
 
             Assert.Contains("업체코드 = '" & client & "'", fm.richSql.Text)
