@@ -137,9 +137,9 @@ Partial Public Class fmCustomConditionReport
                     grdResult.TopRow = grdResult.Row
                     lastFindRowPos = grdResult.Row + 1
 
-                    ' Searches restart at row 1 once the next start position reaches the last row
+                    ' Searches restart at row 1 once the next start position passes the last row
                     ' index.
-                    If lastFindRowPos >= grdResult.Rows.Count - 1 Then
+                    If lastFindRowPos >= grdResult.Rows.Count Then
                         lastFindRowPos = 1
                     End If
                 Catch exFind As Exception
