@@ -15,7 +15,8 @@ Public Class fmFindEMP
             '2014-06-10,추가(퇴사자 제외)
 
         Catch ex As Exception
-
+            Me.VELTAFEN21DBDataSet.사용자검색.Clear()
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         ' Only focus the grid when at least one data row exists beyond the header.
