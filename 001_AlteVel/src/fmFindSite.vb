@@ -69,6 +69,7 @@ Public Class fmFindSite
 
         '마스터 정보를 가져온다.
         Try
+            Call InitGrid()
             '결과처리( 1 정상, 0 결과없음, -1 실패 )
             Select Case RunQrySelect(strSQL, OleRdr)
 
