@@ -40,6 +40,7 @@ Public Class fmGdsStockYearMonthHistory
         GroupBox1.Enabled = False
         btnSaveXls.Enabled = False
         Me.Cursor = Cursors.WaitCursor
+        Try
         ' Unbinding first and leaving only the header row drops the previous year's columns and
         ' total row before the new table is bound.
         Me.bindingSource1.DataSource = Nothing
@@ -60,9 +61,11 @@ Public Class fmGdsStockYearMonthHistory
         CheckVisible()
         ' Keeps the first three columns in place while scrolling across the months.
         fGrid.Cols.Frozen = 3
+        Finally
         GroupBox1.Enabled = True
         btnSaveXls.Enabled = True
         Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub SetDecFormat()
@@ -84,6 +87,7 @@ Public Class fmGdsStockYearMonthHistory
     ''' the data.
     ''' </summary>
     Private Sub SubTotalCalc()
+        fGrid.Subtotal(AggregateEnum.Clear)
         fGrid.SubtotalPosition = SubtotalPositionEnum.BelowData
         If chkSumPosTop.Checked = True Then
             fGrid.SubtotalPosition = SubtotalPositionEnum.AboveData
@@ -491,6 +495,7 @@ Public Class fmGdsStockYearMonthHistory
     Private Sub fGrid_DoubleClick(sender As Object, e As EventArgs) Handles fGrid.DoubleClick
         ' Opens the detail only from a data row in a column whose name contains 마감재고 or 재고금액.
         If fGrid.Rows.Count > 1 And (InStr(fGrid.Cols(fGrid.ColSel).Name, "마감재고", CompareMethod.Text) <> 0 Or InStr(fGrid.Cols(fGrid.ColSel).Name, "재고금액", CompareMethod.Text) <> 0) Then
+            If fGrid.Cols(fGrid.ColSel).Name.ToString.IndexOf("월") < 0 Then Exit Sub
             InitSendValue()
             SendValue1 = udResultYear.Value
             ' Takes the text before 월 in the column name and subtracts 1, so the name needs a 월

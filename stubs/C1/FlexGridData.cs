@@ -169,6 +169,9 @@ namespace C1.Win.C1FlexGrid
         /// (-1: one grand total), above or below the data as <see cref="SubtotalPosition"/> says, with the
         /// aggregate of <paramref name="totalOn"/> over the visible data rows and the caption in the group column
         /// (for a grand total: the first visible scrollable column that is not totalled).</summary>
+        /// <summary>With <see cref="AggregateEnum.Clear"/>: removes every total row.</summary>
+        public void Subtotal(AggregateEnum function) => Subtotal(function, 0, -1, -1, null);
+
         public void Subtotal(AggregateEnum function, int level, int groupOn, int totalOn, string caption)
         {
             if (function == AggregateEnum.Clear) { RemoveNodes(); LayoutChanged(); return; }
