@@ -286,6 +286,9 @@ Public Class fmInfoBaseGdsPartsStock
     Private Sub fGrid_KeyDown(sender As Object, e As KeyEventArgs) Handles fGrid.KeyDown
         Select Case e.KeyCode
             Case Keys.Delete
+                If fGrid.Row < fGrid.Rows.Fixed Then
+                    Exit Sub
+                End If
                 If MessageBox.Show("현재 줄을 변경전 값으로 초기하 하시겠습니까?", "현재줄 초기화", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.OK Then
                     ' Only the edited quantity is reset. The stored value changes only when the
                     ' row is saved.
@@ -402,9 +405,9 @@ Public Class fmInfoBaseGdsPartsStock
                     fGrid.TopRow = fGrid.Row
 
                     lastRowPos = fGrid.Row + 1
-                    ' The search wraps to the first data row once the next start position reaches
+                    ' The search wraps to the first data row once the next start position passes
                     ' the last row.
-                    If lastRowPos >= fGrid.Rows.Count - 1 Then
+                    If lastRowPos >= fGrid.Rows.Count Then
                         lastRowPos = 1
                     End If
 
