@@ -418,8 +418,8 @@ Public Class fmInfoBaseGdsStock
                     Me.fGrid.Row = Me.fGrid.FindRowRegex(txtBox.Text.Trim(), lastRowPos, fGrid.Cols("품명").Index, True)
                     Me.fGrid.TopRow = fGrid.Row
                     lastRowPos = fGrid.Row + 1
-                    ' Near the end of the list the search wraps back to the first data row.
-                    If lastRowPos >= fGrid.Rows.Count - 1 Then lastRowPos = 1
+                    ' Past the last data row the search wraps back to the first data row.
+                    If lastRowPos >= fGrid.Rows.Count Then lastRowPos = 1
                 Catch ex As Exception
 
                 End Try
