@@ -16,7 +16,7 @@ Partial Public Class fmInfoGds
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        If UserPermission.P_BASE_INFO_ADD = False Then
+        If UserPermission.P_BASE_INFO_ADD = False OrElse (UserPermission.P_BASE_INFO_GDS_ADD = False AndAlso (lbl품목코드.Text.Trim = "" OrElse lbl품목코드.Text.Trim <> txt품목코드.Text.Trim)) Then
             MessageBox.Show("권한이 부족합니다. 관리자에게 문의하세요.", "권한 부족", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If

@@ -80,6 +80,21 @@ Public Class MasterStockReportTests
             fm.txt품목코드.Text = copy
             Run(fm, "btnSave_Click", Nothing, EventArgs.Empty)
             Assert.Equal({"업데이트 확인", "품목 추가 확인"}, answers.Captions)
+
+            ' Without the item-add right a loaded item is still saved, but a new code is refused.
+            UserPermission.P_BASE_INFO_GDS_ADD = False
+            Application.DoEvents()
+            fm.fGrid.Row = -1
+            fm.fGrid.Row = fm.fGrid.FindRow(code, 1, fm.fGrid.Cols("품목코드").Index, False, True, False)
+            fm.txt품명.Text = "권한" & code
+            Run(fm, "btnSave_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("권한" & code, Scalar("SELECT 품명 FROM 품목코드 WHERE 품목코드 = @p0", code))
+            Dim refused = NewKey()
+            fm.txt품목코드.Text = refused
+            fm.txt품명.Text = "품명" & refused
+            Run(fm, "btnSave_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM 품목코드 WHERE 품목코드 = @p0", refused)))
+            Assert.Equal("권한 부족", answers.Captions.Last())
         End Using
         Assert.Equal("바뀐" & code, Scalar("SELECT 품명 FROM 품목코드 WHERE 품목코드 = @p0", copy))
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM 품목코드 WHERE 품목코드 = @p0", code)))
