@@ -15,8 +15,8 @@ Partial Public Class fmInfoGds
     ''' regional settings. For example, 1234.5 is written as 1234.5 and never as 1234,5.
     ''' </summary>
     Private Shared Function SqlNumber(ByVal value As Object) As String
-        ' Nothing and DBNull give empty text here, and no number is written after the = sign.
-        If value Is Nothing OrElse IsDBNull(value) Then Return ""
+        ' Nothing and DBNull give NULL here, so the variable is set to NULL after the = sign.
+        If value Is Nothing OrElse IsDBNull(value) Then Return "NULL"
         ' Convert.ToDecimal throws on text that is not a number. The Try in the SQL builders
         ' catches it, and the builder then returns an empty string.
         Return Convert.ToDecimal(value).ToString(System.Globalization.CultureInfo.InvariantCulture)
