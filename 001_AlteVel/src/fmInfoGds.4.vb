@@ -53,6 +53,9 @@ Partial Public Class fmInfoGds
         If cbo계정.Items.Count >= 1 Then cbo계정.SelectedIndex = 0
         If cbo그룹.Items.Count >= 1 Then cbo그룹.SelectedIndex = 0
         If cbo아이템.Items.Count >= 1 Then cbo아이템.SelectedIndex = 0
+        If cbo구분1.Items.Count >= 1 Then cbo구분1.SelectedIndex = 0
+        If cbo구분2.Items.Count >= 1 Then cbo구분2.SelectedIndex = 0
+        If cbo구분3.Items.Count >= 1 Then cbo구분3.SelectedIndex = 0
         txtUP.Value = 0
         txtPP.Value = 0
         chk단종여부.Checked = False
