@@ -236,7 +236,7 @@ Public Class fmPrtPreviewSlipMech
         '-------------------------------------------------------------------------------------------------------
         RunQrySelect(QStr, Rdr)
         Try
-            If IsDBNull(Rdr) = True Then
+            If IsNothing(Rdr) = True Then
                 Return Nothing
             Else
                 Rdr.Read()
@@ -400,6 +400,7 @@ Public Class fmPrtPreviewSlipMech
 
             End Try
         Catch ex As Exception
+            MessageBox.Show("인쇄중 오류가 발생했습니다." + vbCrLf + ex.Message, "인쇄오류", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Debug.Print(ex.Message)
         End Try
     End Sub
@@ -727,7 +728,7 @@ Public Class fmPrtPreviewSlipMech
                         SlipDetail.낱개수량 = PrtRdr("낱개수량")
                         SlipDetail.단가 = PrtRdr("단가")
                         SlipDetail.소계 = PrtRdr("소계")
-                        SlipDetail.품목비고 = PrtRdr("품목비고")
+                        SlipDetail.품목비고 = PrtRdr("품목비고").ToString
                         DrawSlipDetailLine(sender, e, SlipDetail, i)
                     End If
                 Catch ex As Exception
