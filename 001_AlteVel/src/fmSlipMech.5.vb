@@ -88,7 +88,7 @@ Partial Public Class fmSlipMech
             MessageBox.Show("매출전표 검색이 실패하였습니다.", "검색 실패", MessageBoxButtons.OK, MessageBoxIcon.Error)
             MessageBox.Show(Ex.Message)
         Finally
-
+            If OleRdr IsNot Nothing AndAlso Not OleRdr.IsClosed Then OleRdr.Close()
         End Try
     End Sub
 
