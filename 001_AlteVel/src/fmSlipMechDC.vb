@@ -319,12 +319,11 @@ Public Class fmSlipMechDC
     End Sub
 
     Private Sub btnSave_Click(sender As System.Object, e As System.EventArgs) Handles btnSave.Click
-        If Not InputDataOK() Then Exit Sub
-
         ' A non-empty slip number below means an existing slip and leads to an update, and an
         ' empty one leads to an insert. Moving focus here also runs the edited field's Validating
         ' when the save comes from F5.
         btnSave.Focus()
+        If Not InputDataOK() Then Exit Sub
 
         '업데이트 인지 확인
         If lblSlipCode.Text.Trim <> "" Then
