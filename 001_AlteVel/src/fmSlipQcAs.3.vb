@@ -269,7 +269,7 @@ Partial Public Class fmSlipQcAs
             arrSqlText &= "DECLARE @품목코드               NVARCHAR(50)     " & vbCrLf
             arrSqlText &= "DECLARE @품명                   NVARCHAR(50)     " & vbCrLf
             arrSqlText &= "DECLARE @접수불량유형           NVARCHAR(50)     " & vbCrLf
-            arrSqlText &= "DECLARE @접수불량유형기타       NVARCHAR(50)     " & vbCrLf
+            arrSqlText &= "DECLARE @접수불량유형기타       NVARCHAR(100)    " & vbCrLf
             arrSqlText &= "DECLARE @납품일자               DATE             " & vbCrLf
             arrSqlText &= "DECLARE @납품수량               INT              " & vbCrLf
             arrSqlText &= "DECLARE @접수불량수량           INT              " & vbCrLf
@@ -287,7 +287,7 @@ Partial Public Class fmSlipQcAs
             arrSqlText &= "DECLARE @AS처리방법             NVARCHAR(50)     " & vbCrLf
             arrSqlText &= "DECLARE @확정불량원인업체       NVARCHAR(50)     " & vbCrLf
             arrSqlText &= "DECLARE @처리불량유형           NVARCHAR(50)     " & vbCrLf
-            arrSqlText &= "DECLARE @처리불량유형기타       NVARCHAR(50)     " & vbCrLf
+            arrSqlText &= "DECLARE @처리불량유형기타       NVARCHAR(100)    " & vbCrLf
             arrSqlText &= "DECLARE @처리불량수량           INT              " & vbCrLf
             arrSqlText &= "DECLARE @처리업체               NVARCHAR(50)     " & vbCrLf
             arrSqlText &= "DECLARE @처리비용               MONEY            " & vbCrLf

@@ -213,7 +213,13 @@ Public Class SlipTests
 
             fm.lbl전표번호.Text = slipNo
             fm.rbt완료.Checked = True
+            ' The 'other' defect texts hold up to 100 characters.
+            fm.txt접수불량기타.Text = New String("접"c, 100)
+            fm.txt처리불량유형기타.Text = New String("처"c, 100)
             Assert.Equal(0, RunQryInsert(Run(fm, "MakeSqlUpdate")))
+            Assert.Equal({fm.txt접수불량기타.Text, fm.txt처리불량유형기타.Text},
+                         {Scalar("SELECT 접수불량유형기타 FROM QCAS WHERE AS접수전표번호 = @p0", slipNo),
+                          Scalar("SELECT 처리불량유형기타 FROM QCAS WHERE AS접수전표번호 = @p0", slipNo)})
             Assert.Equal(2, CInt(Scalar("SELECT 처리상태 FROM QCAS WHERE AS접수전표번호 = @p0", slipNo)))
             Assert.Equal(fm.txt현장담당자.Text, Scalar("SELECT 현장담당자 FROM QCAS WHERE AS접수전표번호 = @p0", slipNo))
         End Using
