@@ -87,6 +87,10 @@ Public Class AttendanceTests
 
         Assert.Equal("취소사유를 입력하세요.", AttendanceRequestQueries.RequestCancel(CompanyId, 1, id, mon, " ", "").ErrorMessage)
         Assert.True(AttendanceRequestQueries.RequestCancel(CompanyId, 1, id, mon, "일정 변경", "").Success)
+        ' Until the cancel is confirmed, the request's days are still in use.
+        Dim other As Long
+        Assert.StartsWith("해당 기간과 시간에 이미 작성되거나 사용된 근태계가 있습니다.",
+                          AttendanceRequestQueries.SaveDraft(CompanyId, emp, 0, "ANNUAL", "연차", 1D, mon.AddHours(9), mon.AddHours(18), "", "", other).ErrorMessage)
         Assert.True(AttendanceRequestQueries.ConfirmCancel(CompanyId, 1, id).Success)
         Assert.Equal({$"{fri:MM-dd} 0.500 o", $"{mon:MM-dd} 1.000 x"}, Ledger(emp, NextYear))
         Assert.Equal("PartialCancelled", CStr(AttendanceRequestQueries.LoadById(CompanyId, id)("상태")))
@@ -128,6 +132,10 @@ Public Class AttendanceTests
         Dim log = AttendanceRequestQueries.LoadDateCorrectionsAll(CompanyId).Rows.Cast(Of DataRow)().Single(Function(h) CLng(h("신청Id")) = id)
         Assert.Equal("날짜 착오", CStr(log("정정사유")))
         Assert.Equal(2D, CDec(log("이전일수")))
+        ' The rows the correction flagged are no cancel: a rejected cancel returns the request to Confirmed.
+        Assert.True(AttendanceRequestQueries.RequestCancel(CompanyId, 1, id, mon.AddDays(2), "일정 변경", "").Success)
+        Assert.True(AttendanceRequestQueries.RejectCancel(CompanyId, 1, id, "").Success)
+        Assert.Equal("Confirmed", CStr(AttendanceRequestQueries.LoadById(CompanyId, id)("상태")))
         Assert.Equal("정정사유를 입력하세요.",
                      AttendanceRequestQueries.CorrectConfirmedRequest(CompanyId, 1, id, "ANNUAL", "연차", 0.125D, mon.AddHours(9), mon.AddHours(11), "", "", "").ErrorMessage)
     End Sub

@@ -82,6 +82,9 @@ Public NotInheritable Class AttendanceRequestQueries
     Public Shared Function LoadProcessedByMonth(companyId As Long, year As Integer, month As Integer,
                                                 Optional statusFilter As String = "") As DataTable
         Dim filter As String = (If(statusFilter, "")).Trim()
+        Dim monthStartLocal As New DateTime(year, month, 1, 0, 0, 0, DateTimeKind.Local)
+        Dim monthStartUtc As DateTime = monthStartLocal.ToUniversalTime()
+        Dim nextMonthStartUtc As DateTime = monthStartLocal.AddMonths(1).ToUniversalTime()
         ' A row is listed for the month if any one of these matches: confirmed time,
         ' cancel-confirmed time, a period overlapping the month, or a usage day in the month. One
         ' request can therefore appear in several months. The period test uses the window [first
@@ -94,8 +97,8 @@ Public NotInheritable Class AttendanceRequestQueries
             "WHERE r.회사Id=@C " &
             "AND r.상태 IN (N'Confirmed', N'Rejected', N'Cancelled', N'PartialCancelled') " &
             "AND (" &
-            "  (r.확정일시 IS NOT NULL AND YEAR(r.확정일시)=@Y AND MONTH(r.확정일시)=@M) " &
-            "  OR (r.취소확정일시 IS NOT NULL AND YEAR(r.취소확정일시)=@Y AND MONTH(r.취소확정일시)=@M) " &
+            "  (r.확정일시 IS NOT NULL AND r.확정일시 >= @US AND r.확정일시 < @UE) " &
+            "  OR (r.취소확정일시 IS NOT NULL AND r.취소확정일시 >= @US AND r.취소확정일시 < @UE) " &
             "  OR (r.시작일시 IS NOT NULL AND r.종료일시 IS NOT NULL " &
             "      AND r.시작일시 < DATEADD(MONTH, 1, DATEFROMPARTS(@Y, @M, 1)) " &
             "      AND r.종료일시 >= DATEFROMPARTS(@Y, @M, 1)) " &
@@ -122,7 +125,9 @@ Public NotInheritable Class AttendanceRequestQueries
         Return SqlDbHelper.FillDataTable(sql,
             New SqlParameter("@C", companyId),
             New SqlParameter("@Y", year),
-            New SqlParameter("@M", month))
+            New SqlParameter("@M", month),
+            New SqlParameter("@US", monthStartUtc),
+            New SqlParameter("@UE", nextMonthStartUtc))
     End Function
 
     ''' <summary>취소 상신 — 결재 대기 건</summary>
@@ -190,7 +195,7 @@ Public NotInheritable Class AttendanceRequestQueries
     End Function
 
     ''' <summary>
-    ''' 동일 직원의 기존 근태계(임시저장·제출·결재완료·부분취소)와 지정 구간이 겹치면 안내문 반환. 겹치지 않으면 Nothing.
+    ''' 동일 직원의 기존 근태계(임시저장·제출·결재완료·취소상신·부분취소)와 지정 구간이 겹치면 안내문 반환. 겹치지 않으면 Nothing.
     ''' </summary>
     Public Shared Function BuildTimeOverlapFailMessage(
         companyId As Long,
@@ -210,7 +215,7 @@ Public NotInheritable Class AttendanceRequestQueries
         Dim sql As String =
             "SELECT 종류명, 시작일시, 종료일시 FROM dbo.[SuppAtt신청] " &
             "WHERE 회사Id=@C AND 직원Id=@E " &
-            "AND 상태 IN (N'Draft', N'Submitted', N'Confirmed', N'PartialCancelled') " &
+            "AND 상태 IN (N'Draft', N'Submitted', N'Confirmed', N'CancelSubmitted', N'PartialCancelled') " &
             "AND (@Ex=0 OR Id<>@Ex) AND 시작일시 < @End AND @Start < 종료일시 " &
             "ORDER BY 시작일시, Id"
 
@@ -772,11 +777,12 @@ Public NotInheritable Class AttendanceRequestQueries
                                                         Return DbExecutionResult.Fail("취소 상신 건만 반려할 수 있습니다.")
                                                     End If
 
-                                                    ' 기존 취소된 사용 원장이 있으면 부분취소, 아니면 결재완료로 복귀
+                                                    ' 이전에 취소 완결된 적이 있으면 부분취소, 아니면 결재완료로 복귀
                                                     Dim cancelledCount As Integer = SqlDbHelper.ExecuteScalar(Of Integer)(conn, tx,
-                                                        "SELECT COUNT(*) FROM dbo.[SuppAtt사용] WHERE 신청Id=@Id AND 취소여부=1",
+                                                        "SELECT COUNT(*) FROM dbo.[SuppAtt신청] WHERE Id=@Id AND 회사Id=@C AND 취소확정일시 IS NOT NULL",
                                                         0,
-                                                        New SqlParameter("@Id", requestId))
+                                                        New SqlParameter("@Id", requestId),
+                                                        New SqlParameter("@C", companyId))
                                                     Dim newStatus As String = If(cancelledCount > 0, "PartialCancelled", "Confirmed")
 
                                                     ' 취소시작일을 초기화하고, 반려 메모가 있으면 취소비고에 반영
