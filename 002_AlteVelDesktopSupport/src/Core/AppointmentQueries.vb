@@ -93,11 +93,14 @@ Public NotInheritable Class AppointmentQueries
 
     ''' <summary>기준일 기준 해당 조직에 소속되어 있는 직원 ID DataTable.</summary>
     Public Shared Function LoadEmployeeIdsInOrgAt(companyId As Long, orgId As Long, atDate As Date) As DataTable
-        ' DISTINCT because one employee can have more than one row in the same organization
-        ' covering the date.
+        ' Of the rows covering the date, only the one ResolveOrgIdAt picks (later 시작일, then higher
+        ' Id) counts, so an employee is listed under one organization only.
         Return SqlDbHelper.FillDataTable(
             "SELECT DISTINCT a.직원Id FROM dbo.[Supp발령] a " &
-            "WHERE a.회사Id=@C AND a.조직Id=@Org AND a.시작일<=@D AND (a.종료일 IS NULL OR a.종료일>=@D)",
+            "WHERE a.회사Id=@C AND a.조직Id=@Org AND a.시작일<=@D AND (a.종료일 IS NULL OR a.종료일>=@D) " &
+            "AND NOT EXISTS (SELECT 1 FROM dbo.[Supp발령] b " &
+            "WHERE b.회사Id=a.회사Id AND b.직원Id=a.직원Id AND b.시작일<=@D AND (b.종료일 IS NULL OR b.종료일>=@D) " &
+            "AND (b.시작일>a.시작일 OR (b.시작일=a.시작일 AND b.Id>a.Id)))",
             New SqlParameter("@C", companyId),
             New SqlParameter("@Org", orgId),
             New SqlParameter("@D", atDate.Date))
