@@ -13,6 +13,7 @@ Public Class fmAttendanceCorrect
 
     Private _types As DataTable
     Private _loading As Boolean
+    Private _closeOnLoad As Boolean
 
     Public Sub New(companyId As Long, actorEmployeeId As Long, requestId As Long)
         _companyId = companyId
@@ -28,6 +29,13 @@ Public Class fmAttendanceCorrect
         AddHandler _dtStart.ValueChanged, AddressOf OnInputChanged
         AddHandler _dtEnd.ValueChanged, AddressOf OnInputChanged
         AddHandler _btnSave.Click, AddressOf OnSave
+        AddHandler Load, AddressOf OnFormLoad
+    End Sub
+
+    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        If Not _closeOnLoad Then Return
+        DialogResult = DialogResult.Cancel
+        Close()
     End Sub
 
     Private Sub LoadRequest()
@@ -35,7 +43,7 @@ Public Class fmAttendanceCorrect
         If row Is Nothing Then
             MessageBox.Show("신청을 찾을 수 없습니다.", "근태계 정정", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             DialogResult = DialogResult.Cancel
-            Close()
+            _closeOnLoad = True
             Return
         End If
 
@@ -43,7 +51,7 @@ Public Class fmAttendanceCorrect
         If Not String.Equals(Convert.ToString(row("상태")), "Confirmed", StringComparison.OrdinalIgnoreCase) Then
             MessageBox.Show("결재완료 건만 정정할 수 있습니다.", "근태계 정정", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             DialogResult = DialogResult.Cancel
-            Close()
+            _closeOnLoad = True
             Return
         End If
 
