@@ -313,9 +313,14 @@ Public Class fmLoginAccountLink
     Private Sub ReloadAccountList()
         ' The query's flag means active-only, hence the negation of "include inactive".
         _fullTable = ErpLoginAccountQueries.ListEmpAccounts(_companyId, Not _chkIncludeInactive.Checked)
-        ' A null result becomes an empty table, so the filter and the grid binding still work and
-        ' show 0 rows.
-        If _fullTable Is Nothing Then _fullTable = New DataTable()
+        ' A null result, or the column-less table of a failed query, becomes an empty table with the
+        ' searched columns, so the filter and the grid binding still work and show 0 rows.
+        If _fullTable Is Nothing OrElse _fullTable.Columns.Count = 0 Then
+            _fullTable = New DataTable()
+            _fullTable.Columns.Add("로그인ID", GetType(String))
+            _fullTable.Columns.Add("이름", GetType(String))
+            _fullTable.Columns.Add("연결직원", GetType(String))
+        End If
         ApplySearchFilter()
     End Sub
 
