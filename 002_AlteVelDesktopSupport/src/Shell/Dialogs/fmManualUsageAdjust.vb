@@ -80,6 +80,9 @@ Namespace Shell.Dialogs
 
             _dtUsage.Format = DateTimePickerFormat.Short
             _dtUsage.Dock = DockStyle.Fill
+            ' The picker is limited to the dialog's year, the only year the grid and balance show.
+            _dtUsage.MinDate = New DateTime(_year, 1, 1)
+            _dtUsage.MaxDate = New DateTime(_year, 12, 31)
             ' Defaults to the first day of the current month in the dialog's year. Using day 1
             ' avoids invalid dates such as 29 February in another year.
             _dtUsage.Value = New DateTime(_year, Math.Min(DateTime.Today.Month, 12), 1)
