@@ -233,11 +233,15 @@ Namespace Shell.Ui
 
             grid.SaveExcel(filePath, flags)
 
-            ' Rows.Count includes the fixed header rows, so header cells get borders too. Cells
-            ' are addressed from sheet row 0, column 0.
-            Dim gridRows = grid.Rows.Count
-            Dim colCount = 0
+            ' The count includes the fixed header rows, so header cells get borders too, and leaves
+            ' out rows hidden or filtered out when only visible cells are saved. Cells are addressed
+            ' from sheet row 0, column 0.
             Dim visibleOnly = (CInt(flags) And CInt(FlexGrid.FileFlags.VisibleOnly)) <> 0
+            Dim gridRows = 0
+            For i = 0 To grid.Rows.Count - 1
+                If Not visibleOnly OrElse grid.Rows(i).IsVisible Then gridRows += 1
+            Next
+            Dim colCount = 0
             For i = 0 To grid.Cols.Count - 1
                 If Not visibleOnly OrElse grid.Cols(i).Visible Then colCount += 1
             Next
