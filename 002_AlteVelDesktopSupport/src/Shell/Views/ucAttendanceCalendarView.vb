@@ -949,9 +949,11 @@ Namespace Shell.Views
                         ' it after a selection moves.
                         cell.Tag = New DayCellState(dayNo, back)
                         ApplyCellBack(cell, back)
+                        Dim oldDayFont As Font = dayLbl.Font
                         dayLbl.Font = If(dt2 = today,
                             New Font("맑은 고딕", 13.5F, FontStyle.Bold Or FontStyle.Underline),
                             New Font("맑은 고딕", 13.5F, FontStyle.Bold))
+                        If oldDayFont IsNot Nothing AndAlso oldDayFont IsNot dayLbl.Font Then oldDayFont.Dispose()
                     End If
                 Next
             Next
