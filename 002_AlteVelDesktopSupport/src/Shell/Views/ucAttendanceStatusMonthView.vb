@@ -195,7 +195,8 @@ Public Class ucAttendanceStatusMonthView
         SetCol("근속년수", "근속", 48, "0.000", TextAlignEnum.RightCenter)
         SetCol("발생연차", "발생", 56, "0.000", TextAlignEnum.RightCenter)
         SetCol("사용가능연차", "사용가능", 64, "0.000", TextAlignEnum.RightCenter)
-        ' The column is hidden, so the frozen count and the header builder both pass over it.
+        ' The column is hidden, so the header builder passes over it. The frozen count still
+        ' includes it.
         If _grid.Cols.Contains("사용가능연차") Then
             _grid.Cols("사용가능연차").Visible = False
         End If
@@ -219,7 +220,7 @@ Public Class ucAttendanceStatusMonthView
     End Sub
 
     ''' <summary>
-    ''' Freezes the visible columns before the first day column or the month total, so names and
+    ''' Freezes the columns before the first day column or the month total, so names and
     ''' totals stay put while the days scroll. Any earlier column whose name starts with "D" would
     ''' end the frozen block there.
     ''' </summary>
@@ -230,9 +231,7 @@ Public Class ucAttendanceStatusMonthView
             If nm Is Nothing Then Continue For
             If nm.StartsWith("D", StringComparison.OrdinalIgnoreCase) OrElse
                String.Equals(nm, "월합계", StringComparison.Ordinal) Then Exit For
-            If _grid.Cols(i).Visible Then
-                frozenCount += 1
-            End If
+            frozenCount += 1
         Next
         _grid.Cols.Frozen = Math.Max(_grid.Cols.Fixed, frozenCount)
     End Sub
@@ -471,6 +470,8 @@ Public Class ucAttendanceStatusMonthView
     ''' </summary>
     Private Const GridFontBasePt As Single = 9.0F
     Private _fontDelta As Integer = 0
+    Private _gridBodyFont As Font
+    Private _gridHeaderFont As Font
 
 #End Region
 
@@ -498,12 +499,18 @@ Public Class ucAttendanceStatusMonthView
         Dim pt = GridFontBasePt + _fontDelta
         Dim body = New Font("맑은 고딕", pt)
         Dim header = New Font("맑은 고딕", pt, FontStyle.Bold)
+        Dim oldBody = _gridBodyFont
+        Dim oldHeader = _gridHeaderFont
+        _gridBodyFont = body
+        _gridHeaderFont = header
         _grid.Font = body
         _grid.Styles.Normal.Font = body
         _grid.Styles.Alternate.Font = body
         _grid.Styles.Highlight.Font = body
         _grid.Styles.Focus.Font = body
         _grid.Styles.Fixed.Font = header
+        If oldBody IsNot Nothing Then oldBody.Dispose()
+        If oldHeader IsNot Nothing Then oldHeader.Dispose()
         UpdateFontButtonEnabled()
         AutoSizeGridCells()
     End Sub
