@@ -34,10 +34,10 @@ Partial Public Class fmSlipMech
     End Sub
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
-        If Not InputDataOK() Then Exit Sub
-
-        ' Moving focus to the button takes it away from any open editor before the slip is saved.
+        ' Moving focus to the button takes it away from any open editor, and runs the edited
+        ' field's Validating, before the slip is checked and saved.
         btnSave.Focus()
+        If Not InputDataOK() Then Exit Sub
 
         ' A non-blank slip code means an existing slip is updated; a blank code means a new slip
         ' is inserted.

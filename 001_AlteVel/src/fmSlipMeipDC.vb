@@ -254,10 +254,12 @@ Public Class fmSlipMeipDC
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        ' Moving focus first runs the edited field's Validating, so a cleared client name resets
+        ' the slip before the check.
+        btnSave.Focus()
         If Not InputDataOK() Then
             Exit Sub
         End If
-        btnSave.Focus()
 
         ' A non-empty slip number means an existing slip, so it is saved as an update and needs
         ' MOD rather than ADD.
