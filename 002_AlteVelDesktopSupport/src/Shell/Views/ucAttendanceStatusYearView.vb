@@ -38,6 +38,8 @@ Namespace Shell.Views
 
         Private Const GridFontBasePt As Single = 9.0F
         Private _fontDelta As Integer = 0
+        Private _gridBodyFont As Font
+        Private _gridHeaderFont As Font
 
         Public ReadOnly Property CurrentYear As Integer
             Get
@@ -174,8 +176,8 @@ Namespace Shell.Views
                 SupportFlexGrid.AddRowNumberColumn(dt, "No")
 
                 ' Setting a new DataSource rebuilds the columns and their styles, so every step
-                ' below runs again on each load. The order matters: BuildHeader and the frozen
-                ' count read the Caption and Visible values set by ApplyColumnLayout, and
+                ' below runs again on each load. The order matters: BuildHeader reads the Caption
+                ' and Visible values set by ApplyColumnLayout, and
                 ' ApplyGridFont comes last because its auto-sizing replaces the widths given to
                 ' SetCol.
                 _grid.DataSource = dt
@@ -212,7 +214,7 @@ Namespace Shell.Views
             SetCol("발생연차", "발생", 56, "0.000", TextAlignEnum.RightCenter)
             SetCol("사용가능연차", "사용가능", 64, "0.000", TextAlignEnum.RightCenter)
             ' The column stays in the DataTable but is hidden. This keeps it out of the header
-            ' loop, the frozen count and the VisibleOnly Excel export.
+            ' loop and the VisibleOnly Excel export.
             If _grid.Cols.Contains("사용가능연차") Then
                 _grid.Cols("사용가능연차").Visible = False
             End If
@@ -242,12 +244,12 @@ Namespace Shell.Views
                        String.Equals(nm, "년합계", StringComparison.Ordinal) Then
                         Exit For
                     End If
-                    If _grid.Cols(i).Visible Then frozenCount += 1
+                    frozenCount += 1
                 End If
             Next
-            ' Freezes the visible columns to the left of the first month or 년합계 column. Hidden
-            ' columns such as 사용가능연차 are not counted, and columns with a null name neither count
-            ' nor end the scan.
+            ' Freezes the columns to the left of the first month or 년합계 column. Frozen is an index
+            ' count, so hidden columns such as 사용가능연차 count too, and columns with a null name
+            ' neither count nor end the scan.
             _grid.Cols.Frozen = Math.Max(_grid.Cols.Fixed, frozenCount)
         End Sub
 
@@ -486,6 +488,10 @@ Namespace Shell.Views
             Dim pt As Single = GridFontBasePt + _fontDelta
             Dim f As New Font("맑은 고딕", pt)
             Dim fBold As New Font("맑은 고딕", pt, FontStyle.Bold)
+            Dim oldBody = _gridBodyFont
+            Dim oldHeader = _gridHeaderFont
+            _gridBodyFont = f
+            _gridHeaderFont = fBold
             _grid.Font = f
             _grid.Styles.Normal.Font = f
             _grid.Styles.Alternate.Font = f
@@ -494,6 +500,8 @@ Namespace Shell.Views
             ' Header rows use bold at the same size. The fixed-row height below is calculated from
             ' this bold font.
             _grid.Styles.Fixed.Font = fBold
+            If oldBody IsNot Nothing Then oldBody.Dispose()
+            If oldHeader IsNot Nothing Then oldHeader.Dispose()
             UpdateFontButtonEnabled()
             AutoSizeGridCells()
         End Sub
