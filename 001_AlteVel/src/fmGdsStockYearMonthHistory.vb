@@ -41,30 +41,30 @@ Public Class fmGdsStockYearMonthHistory
         btnSaveXls.Enabled = False
         Me.Cursor = Cursors.WaitCursor
         Try
-        ' Unbinding first and leaving only the header row drops the previous year's columns and
-        ' total row before the new table is bound.
-        Me.bindingSource1.DataSource = Nothing
-        fGrid.DataSource = Nothing
-        fGrid.Rows.Count = 1
+            ' Unbinding first and leaving only the header row drops the previous year's columns and
+            ' total row before the new table is bound.
+            Me.bindingSource1.DataSource = Nothing
+            fGrid.DataSource = Nothing
+            fGrid.Rows.Count = 1
 
-        ' Columns are created from whatever the table function returns, so column names, not
-        ' positions, drive the formatting, totals and hiding below.
-        fGrid.AutoGenerateColumns = True
-        Me.bindingSource1.DataSource = GetData(MakeQryStr, CStr(udResultYear.Value))
+            ' Columns are created from whatever the table function returns, so column names, not
+            ' positions, drive the formatting, totals and hiding below.
+            fGrid.AutoGenerateColumns = True
+            Me.bindingSource1.DataSource = GetData(MakeQryStr, CStr(udResultYear.Value))
 
-        fGrid.DataSource = bindingSource1
-        ' Order matters: CheckVisible reads the 합계 row, so totals must be built before it runs.
-        SetDecFormat()
-        SubTotalCalc()
-        fGrid.AutoResize = True
-        fGrid.AutoSizeCols()
-        CheckVisible()
-        ' Keeps the first three columns in place while scrolling across the months.
-        fGrid.Cols.Frozen = 3
+            fGrid.DataSource = bindingSource1
+            ' Order matters: CheckVisible reads the 합계 row, so totals must be built before it runs.
+            SetDecFormat()
+            SubTotalCalc()
+            fGrid.AutoResize = True
+            fGrid.AutoSizeCols()
+            CheckVisible()
+            ' Keeps the first three columns in place while scrolling across the months.
+            fGrid.Cols.Frozen = 3
         Finally
-        GroupBox1.Enabled = True
-        btnSaveXls.Enabled = True
-        Me.Cursor = Cursors.Default
+            GroupBox1.Enabled = True
+            btnSaveXls.Enabled = True
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
