@@ -77,9 +77,6 @@ Public Class fmFindSite
                     MessageBox.Show("검색 결과가 없습니다.", "검색 실패", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     OleRdr.Close()
                 Case 1
-                    '초기화 
-                    Call InitGrid()
-
                     '입력처리 
                     Do While OleRdr.Read()
                         fGrid.Rows.Add()
