@@ -953,7 +953,7 @@ Namespace Shell.Views
                         dayLbl.Font = If(dt2 = today,
                             New Font("맑은 고딕", 13.5F, FontStyle.Bold Or FontStyle.Underline),
                             New Font("맑은 고딕", 13.5F, FontStyle.Bold))
-                        If oldDayFont IsNot Nothing AndAlso oldDayFont IsNot dayLbl.Font Then oldDayFont.Dispose()
+                        oldDayFont.Dispose()
                     End If
                 Next
             Next
