@@ -113,7 +113,8 @@ Label_Next_Line:
     Private Sub grdResult_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdResult.DoubleClick
         '전표 이면 연동- 전표번호 취득 후 바로 연동
         If grdResult.Rows.Count <= 1 Then Exit Sub
-        If grdResult.RowSel <= 1 Then Exit Sub
+        ' Row 1 is the first slip line when the subtotal sits below the data; subtotal rows open nothing.
+        If grdResult.RowSel < 1 OrElse grdResult.Rows(grdResult.RowSel).IsNode Then Exit Sub
 
         ' Each job takes its date from a differently named column. Slip number and sub key always
         ' come from the same two columns.

@@ -203,6 +203,17 @@ Public Class MasterStockReportTests
             Assert.Equal(4, g.Rows.Count)   ' header, subtotal on top, two lines
             Assert.Equal({5D, 4000D}, {CDec(g(1, "수량")), CDec(g(1, "합계"))})
             Assert.Equal({s1, s1}, {g(2, "전표번호"), g(3, "전표번호")})
+
+            ' With the subtotal below the lines, a double-click on row 1 opens that line's slip.
+            Dim main = Global.AlteVel.My.MyProject.Forms.fmMain
+            main.Show()
+            fm.chkSumPosTop.Checked = False
+            g.Row = 1
+            Run(fm, "grdResult_DoubleClick", g, EventArgs.Empty)
+            Dim slip = Global.AlteVel.My.MyProject.Forms.fmSlipMech
+            Assert.Equal(s1, slip.lblSlipCode.Text)
+            slip.Dispose()
+            main.Dispose()
         End Using
     End Sub
 
