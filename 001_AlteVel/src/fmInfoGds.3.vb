@@ -175,8 +175,7 @@ Partial Public Class fmInfoGds
             strSql += "SET @구분3    = '" & SqlText(cbo구분3.SelectedValue) & "'                   " & ControlChars.CrLf
             strSql += "SET @UP       =  " & SqlNumber(txtUP.Value) & "                               " & ControlChars.CrLf
             strSql += "SET @PP       =  " & SqlNumber(txtPP.Value) & "                               " & ControlChars.CrLf
-            ' The update also sets 생성일자 to the server's current time, so after any save that
-            ' column holds the time of the last save.
+            ' 생성일자 keeps the date the item was made; only a row without one gets the time of this save.
             strSql += "SET @생성일자 = GETDATE()                                          " & ControlChars.CrLf
             strSql += "SET @재고유무 =  " & IIf(chk재고유무.Checked = True, "'v'", "NULL") & "   " & ControlChars.CrLf
             strSql += "SET @단종여부 =  " & IIf(chk단종여부.Checked = True, "'x'", "NULL") & "   " & ControlChars.CrLf
@@ -207,7 +206,7 @@ Partial Public Class fmInfoGds
             strSql += "          ,[구분3]      = @구분3                                   " & ControlChars.CrLf
             strSql += "          ,[U/P]        = @UP                                      " & ControlChars.CrLf
             strSql += "          ,[p/p]        = @PP                                      " & ControlChars.CrLf
-            strSql += "          ,[생성일자]   = @생성일자                                " & ControlChars.CrLf
+            strSql += "          ,[생성일자]   = ISNULL([생성일자], @생성일자)            " & ControlChars.CrLf
             strSql += "          ,[재고유무]   = @재고유무                                " & ControlChars.CrLf
             strSql += "          ,[단종여부]   = @단종여부                                " & ControlChars.CrLf
             strSql += "          ,[포장수량]   = @포장수량                                " & ControlChars.CrLf

@@ -62,6 +62,7 @@ Public Class MasterStockReportTests
             Run(fm, "btnSave_Click", Nothing, EventArgs.Empty)
             Assert.Equal(1500, CInt(Scalar("SELECT [U/P] FROM 품목코드 WHERE 품목코드 = @p0", code)))
             Assert.Equal(code, fm.txt직전작업코드.Text)
+            Scalar("UPDATE 품목코드 SET 생성일자 = @p1 WHERE 품목코드 = @p0", code, #2/3/2001#)
 
             ' 내용복사 jumps to the item just saved (once the reloaded list is shown); choosing its row again
             ' loads it for editing.
@@ -73,6 +74,7 @@ Public Class MasterStockReportTests
             fm.txt품명.Text = "바뀐" & code
             Run(fm, "btnSave_Click", Nothing, EventArgs.Empty)
             Assert.Equal("바뀐" & code, Scalar("SELECT 품명 FROM 품목코드 WHERE 품목코드 = @p0", code))
+            Assert.Equal(#2/3/2001#, CDate(Scalar("SELECT 생성일자 FROM 품목코드 WHERE 품목코드 = @p0", code)))
 
             Application.DoEvents()
             fm.fGrid.Row = -1
