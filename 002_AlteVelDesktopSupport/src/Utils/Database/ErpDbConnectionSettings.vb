@@ -1,3 +1,4 @@
+Imports System.Configuration
 Imports System.Data.SqlClient
 Imports AlteVel.DesktopSupport.Utils.Registry
 
@@ -6,7 +7,8 @@ Namespace Utils.Database
 Public NotInheritable Class ErpDbConnectionSettings
 
     Private Const DbUserId As String = "sa"
-    Private Const DbUserPassword As String = "<DB_PASSWORD>"
+    ''' <summary>The sa password is the DbUserPassword setting in the program's .config file, not a constant of the program.</summary>
+    Private Shared ReadOnly DbUserPassword As String = If(ConfigurationManager.AppSettings("DbUserPassword"), "")
 
     ''' <summary>
     ''' Every connection built here uses this catalog, whatever host the registry names.
